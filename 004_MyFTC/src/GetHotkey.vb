@@ -28,8 +28,11 @@ Public Class GetHotkey
     ''' <summary>
     ''' Returns the key code and then the modifier mask; Code 0 preselects no key.
     ''' </summary>
-    Public Function Show(Optional ByVal Code As Byte = 0, Optional ByVal Shift As Byte = 0, Optional ByVal GlobalHotKey As Boolean = False) As Byte()
+    Public Function GetHotkey(Optional ByVal Code As Byte = 0, Optional ByVal Shift As Byte = 0, Optional ByVal GlobalHotKey As Boolean = False) As Byte()
         chkWin.Enabled = GlobalHotKey
+        ' The dialog is reused, so the last hotkey's modifiers are cleared first.
+        bytModifier = 0
+        chkShift.Checked = False : chkCtrl.Checked = False : chkAlt.Checked = False : chkWin.Checked = False
         Dim bytAnswer(1) As Byte
 
         cmbKeyNum.BeginUpdate()

@@ -20,7 +20,7 @@ Public Class Globals
     Public Shared SpeakOmReturn As Boolean
     Public Shared AlwaysSave As Boolean
 
-    Public Shared UserFile As String
+    Public Shared UserFile As String = ""
     Public Shared PhrasesPath As String
     Public Shared Workingdir As String = System.AppDomain.CurrentDomain.BaseDirectory
     Public Shared WithEvents Remote As Remote
@@ -71,6 +71,16 @@ Public Class Globals
             Case "SHOWHIDEWP"
                 Abbr.WordPredEnabled = Not Abbr.WordPredEnabled
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' Reads MyFTC.ini beside the exe as MainWindow.SaveSettings writes it: the user file to reopen
+    ''' and the window bounds.
+    ''' </summary>
+    Public Shared Sub LoadSettings()
+        Dim SettingsIni As New IniFile.IniFile(Workingdir & "MyFTC.ini", ","c, True)
+        UserFile = SettingsIni.GetKey("General", "UserFile")
+        SizePos = New Rectangle(SettingsIni.GetKey("Window", "Left"), SettingsIni.GetKey("Window", "Top"), SettingsIni.GetKey("Window", "Width"), SettingsIni.GetKey("Window", "Height"))
     End Sub
 
     Public Shared Sub OpenUser()

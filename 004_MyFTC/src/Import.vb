@@ -16,8 +16,8 @@ Public Class Import
         For counter = 0 To aryFiles.GetUpperBound(0)
             ' Drops the path and the four-character ".phr" extension. For "C:\p\Food.phr" the last
             ' "\" is at 4, so the length is 13 - 4 - 5 = 4, which gives "Food".
-            Tree.Add(aryFiles(counter).Substring(aryFiles(counter).LastIndexOf("\") + 1, _
-                                                aryFiles(counter).Length - aryFiles(counter).LastIndexOf("\") - 5))
+            Tree.Add(aryFiles(counter).Substring(aryFiles(counter).LastIndexOf(Path.DirectorySeparatorChar) + 1, _
+                                                aryFiles(counter).Length - aryFiles(counter).LastIndexOf(Path.DirectorySeparatorChar) - 5))
             Dim MyLines As ArrayList = GetFile(aryFiles(counter))
 
             MakeTree(Tree(counter), CType(MyLines.ToArray(GetType(String)), String()), 3)

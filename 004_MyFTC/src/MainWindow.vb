@@ -10,6 +10,8 @@ Partial Friend Class MainWindow
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        ' Shown first, so MainWindow_Load registers the hotkeys also when the window starts hidden.
+        Show()
         If Minimized Then ToggleVisibility()
 
     End Sub
@@ -221,10 +223,18 @@ Partial Friend Class MainWindow
 
                 ' The title is the file name without its folder and without its last four
                 ' characters, so "C:\data\home.ftc" gives "home - MyFTC".
-                .Text = UserFile.Substring(UserFile.LastIndexOf("\"c) + 1, UserFile.Length - UserFile.LastIndexOf("\"c) - 5) & " - MyFTC"
+                .Text = UserFile.Substring(UserFile.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, UserFile.Length - UserFile.LastIndexOf(IO.Path.DirectorySeparatorChar) - 5) & " - MyFTC"
             End With
 
         End If
+    End Sub
+    ''' <summary>
+    ''' Registers the global hotkey of aryHotkeys(Row), key code then modifier mask, so that it sets
+    ''' Pressed, in place of the one Listener held.
+    ''' </summary>
+    Public Sub SetHotkey(ByRef Listener As MCLHotkey.GlobalHotkeyListener, ByVal Pressed As Threading.ManualResetEvent, ByVal Row As Byte)
+        If Not IsNothing(Listener) Then Listener.Dispose()
+        Listener = New MCLHotkey.GlobalHotkeyListener(CType(CInt(aryHotkeys(Row, 0)), Keys), CInt(aryHotkeys(Row, 1)), Pressed)
     End Sub
     Private Sub HotkeyCOM_HotkeyPressed(ByVal sender As Object, ByVal e As System.EventArgs) Handles HotkeyCOM.HotkeyPressed
         Me.ToggleVisibility()
@@ -264,6 +274,7 @@ Partial Friend Class MainWindow
             starterdata.Close()
             starterdatawriter.Close()
             OpenUser()
+            MainWindow_Load(Nothing, Nothing)
         End If
     End Sub
     Private Sub mnuNewWindow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNewWindow.Click
@@ -282,7 +293,7 @@ Partial Friend Class MainWindow
             ' The child is added first because TextFile and MainText act on the active child.
             AddMdiChild()
             TextFile = dlgOpenText.FileName
-            ActiveMdiChild.Text = TextFile.Substring(TextFile.LastIndexOf("\"c) + 1, TextFile.Length - TextFile.LastIndexOf("\"c) - 1)
+            ActiveMdiChild.Text = TextFile.Substring(TextFile.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, TextFile.Length - TextFile.LastIndexOf(IO.Path.DirectorySeparatorChar) - 1)
             Dim opentext As New IO.StreamReader(TextFile)
             MainText.Text = opentext.ReadToEnd()
             opentext.Close()
@@ -359,7 +370,7 @@ Partial Friend Class MainWindow
         dlgSaveText.FileName = TextFile
         If dlgSaveText.ShowDialog() = DialogResult.OK Then
             TextFile = dlgSaveText.FileName
-            ActiveMdiChild.Text = TextFile.Substring(TextFile.LastIndexOf("\"c) + 1, TextFile.Length - TextFile.LastIndexOf("\"c) - 1)
+            ActiveMdiChild.Text = TextFile.Substring(TextFile.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, TextFile.Length - TextFile.LastIndexOf(IO.Path.DirectorySeparatorChar) - 1)
             mnuSaveText.PerformClick()
         End If
     End Sub

@@ -27,7 +27,7 @@ Partial Public Class Start : Inherits System.Windows.Forms.Form
         ' Created only after the settings load so StartMinimized and SizePos hold the saved
         ' values.
         MainForm = New MainWindow(StartMinimized) 'Creates a new instance of the window
-        MainForm.Bounds = SizePos 'Setting Window size and position
+        If Not SizePos.IsEmpty Then MainForm.Bounds = SizePos 'Setting Window size and position (none on a first run)
 
         'Allows the form's events to be called from within a callback (this is so the abbreviations can actually be inserted. If not allowed the Hotkey callback invokes the form the form's events to run and they do, but the insertion happens before the forms thread catches up so it gets inserted out of order)
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
