@@ -197,11 +197,6 @@ Partial Friend Class MainWindow
                     .mnuStartupLoad.Checked = True
                 End If
 
-                .AddMdiChild()
-                If MdiMaximized Then
-                    .ActiveMdiChild.WindowState = FormWindowState.Maximized
-                End If
-
                 .GetPhrases(CByte(0))
 
                 .SetHotkey(HotkeyListenerMW, HotkeyPressedMW, 3)
@@ -220,6 +215,13 @@ Partial Friend Class MainWindow
                 .mnuSaveText.Enabled = True
                 .mnuSaveTextAs.Enabled = True
                 .mnuWindows.Enabled = True
+
+                ' The text window is added after the menus are enabled: Mono copies the menu into
+                ' the MDI window's merged menu as it stands when the child comes.
+                .AddMdiChild()
+                If MdiMaximized Then
+                    .ActiveMdiChild.WindowState = FormWindowState.Maximized
+                End If
 
                 ' The title is the file name without its folder and without its last four
                 ' characters, so "C:\data\home.ftc" gives "home - MyFTC".
