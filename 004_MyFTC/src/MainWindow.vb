@@ -83,7 +83,7 @@ Partial Friend Class MainWindow
         ' before End stops the process.
         UnHookKeyboard()
         SaveSettings()
-        If Not IsNothing(MK.TrayIcon) Then
+        If Not IsNothing(MK) AndAlso Not IsNothing(MK.TrayIcon) Then
             MK.TrayIcon.Dispose()
         End If
         TrayIcon.Dispose()

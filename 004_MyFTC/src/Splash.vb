@@ -26,7 +26,7 @@ Public Class Splash
     End Sub
 
     Private Sub lblLink_Clicked(ByVal sender As System.Object, ByVal a As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblLink.LinkClicked
-        System.Diagnostics.Process.Start(lblLink.Links(0).LinkData)
+        System.Diagnostics.Process.Start("http://" & lblLink.Text)
     End Sub
 
     Private Sub Splash_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
