@@ -42,6 +42,49 @@ Public Class ProgramTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FirstRunNewUserTypingTextFileAboutAndExitWithoutSaving()
+        Dim user As String = Path.Combine(Path.GetTempPath(), "first" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".ftc")
+        Dim text As String = Path.ChangeExtension(user, ".txt")
+        Using app As New Program(Nothing)
+            Dim w As String = Program.Window("^MyFTC$")
+            Assert.NotEqual("", w)
+            Program.Keys(w, "ctrl+n")
+            Dim dlg As String = Program.Window("New User")
+            Program.Type(dlg, user)
+            Program.Keys(dlg, "Return")
+            w = Program.Window(Path.GetFileNameWithoutExtension(user) & " - MyFTC")
+            Assert.NotEqual("", w)
+
+            ' The keyboard hook expands an abbreviation and fixes the space before a full stop.
+            Program.Click(w, 300, 350)
+            Program.Type(w, "hi btw ")
+            Threading.Thread.Sleep(800)
+            Program.Type(w, "ok .")
+            Threading.Thread.Sleep(800)
+            Program.Keys(w, "ctrl+shift+s")
+            dlg = Program.Window("Save Text File As")
+            Program.Type(dlg, text)
+            Program.Keys(dlg, "Return")
+            Assert.NotEqual("", Program.Window(Path.GetFileName(text)))
+            Assert.Equal("hi by the way ok.  ", File.ReadAllText(text))
+
+            ' Help > About shows the splash as an about box; Esc closes it.
+            Program.Keys(w, "alt+h", "a")
+            Assert.NotEqual("", Program.Window("1.0.0.Beta"))
+            Program.Xdo("key Escape")
+            Threading.Thread.Sleep(500)
+            Assert.Equal("", Program.Window("1.0.0.Beta", 1))
+
+            ' Exit, answering No: the user file stays as New User wrote it.
+            Dim written As Date = File.GetLastWriteTime(user)
+            Program.Keys(w, "alt+F4")
+            Program.Keys(Program.Window("Save User Settings"), "alt+n")
+            Assert.True(app.Proc.WaitForExit(15000))
+            Assert.Equal(written, File.GetLastWriteTime(user))
+        End Using
+    End Sub
+
     Shared Sub New()
         ChannelServices.RegisterChannel(New Tcp.TcpClientChannel(), False)
     End Sub
