@@ -17,6 +17,8 @@ Public Class Abbreviations
 
 	Public Sub SetAbbr(ByVal Abbreviations(,) As String)
 		Dim i As Integer
+		' A user's abbreviations replace the last user's.
+		Abbr.Clear()
 		For i = 0 To Abbreviations.GetUpperBound(0)
 			' Hashtable.Add throws on a duplicate abbreviation.
 			Abbr.Add(Abbreviations(i, 0), Abbreviations(i, 1))

@@ -326,7 +326,7 @@ Partial Friend Class MainWindow
             wordpred(i, 1) = CStr(Abbr.Words.Item(i).Frequency)
         Next
         UserIni.SetCustomSection("Word Prediction List", wordpred)
-        UserIni.SetKey("Word Prediction Settings", "FontFamily", Abbr.WordPredSettings.Font.FontFamily.ToString)
+        UserIni.SetKey("Word Prediction Settings", "FontFamily", Abbr.WordPredSettings.Font.FontFamily.Name)
         UserIni.SetKey("Word Prediction Settings", "FontSize", CStr(Abbr.WordPredSettings.Font.SizeInPoints))
         UserIni.SetKey("Word Prediction Settings", "FontStyle", CStr(Abbr.WordPredSettings.Font.Style))
         UserIni.SetKey("Word Prediction Settings", "ForeColor", Abbr.WordPredSettings.ForeColor.Name)

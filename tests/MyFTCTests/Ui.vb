@@ -32,7 +32,7 @@ Public Module Ui
         End If
         Dim err As ExceptionDispatchInfo = Nothing
         Host.Invoke(Sub()
-                        Steps.Clear() : Captions.Clear()
+                        Steps.Clear() : Captions.Clear() : Unexpected = Nothing
                         Try
                             Body()
                         Catch ex As Exception
@@ -41,6 +41,7 @@ Public Module Ui
                         Pump()
                     End Sub)
         If err IsNot Nothing Then err.Throw()
+        Assert.True(Unexpected Is Nothing, "Unanswered dialog: " & Unexpected)
     End Sub
 
     ''' <summary>Queues the answers to the next dialogs, one step each.</summary>
@@ -60,16 +61,27 @@ Public Module Ui
     End Sub
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-        If Steps.Count = 0 Then Exit Sub
+        Answered.RemoveAll(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms
             If f.Modal AndAlso f.Visible AndAlso Not Answered.Contains(f) Then
-                Answered.Add(f)
-                Captions.Add(f.Text)
-                Steps.Dequeue()(f)
+                If Steps.Count > 0 Then
+                    Answered.Add(f)
+                    Captions.Add(f.Text)
+                    Waiting = Now
+                    Steps.Dequeue()(f)
+                ElseIf Now > Waiting.AddSeconds(10) Then
+                    ' Nobody was to answer it: closed, so that the test fails instead of hanging.
+                    Unexpected = f.Text
+                    f.Close()
+                End If
                 Exit Sub
             End If
         Next
+        Waiting = Now
     End Sub
+
+    Private Waiting As Date = Now
+    Private Unexpected As String
 
     ''' <summary>The controls of type T inside Parent, at any depth.</summary>
     Public Function All(Of T As Control)(ByVal Parent As Control) As IEnumerable(Of T)
