@@ -61,17 +61,18 @@ Public Module Ui
     End Sub
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-        Answered.RemoveAll(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms
-            If f.Modal AndAlso f.Visible AndAlso Not Answered.Contains(f) Then
-                If Steps.Count > 0 Then
+            If f.Modal AndAlso f.Visible Then
+                If Steps.Count > 0 AndAlso Not Answered.Contains(f) Then
                     Answered.Add(f)
+                    AddHandler f.VisibleChanged, Sub() If Not f.Visible Then Answered.Remove(f)
                     Captions.Add(f.Text)
                     Waiting = Now
                     Steps.Dequeue()(f)
                 ElseIf Now > Waiting.AddSeconds(10) Then
                     ' Nobody was to answer it: closed, so that the test fails instead of hanging.
                     Unexpected = f.Text
+                    Waiting = Now
                     f.Close()
                 End If
                 Exit Sub
