@@ -10,7 +10,8 @@ Public Class ProgramTests
     Public Sub StartReopensUserSpeaksAnswersRemoteAndExitSaves()
         Dim user As String = StarterCopy()
         Using app As New Program(Ini(user, 30, 40, 640, 480))
-            Dim w As String = Program.Window(Path.GetFileNameWithoutExtension(user) & " - MyFTC")
+            Dim title As String = Path.GetFileNameWithoutExtension(user) & " - MyFTC"
+            Dim w As String = Program.Window(title)
             Assert.NotEqual("", w)
             Dim geometry As String = Program.Xdo("getwindowgeometry " & w)
             Assert.True(geometry.Contains("Geometry: 632x453"), geometry)
@@ -24,10 +25,10 @@ Public Class ProgramTests
             ' Another program hides and shows the window through the remoting host.
             Dim remote As MyFTCRemote.Remote = Activator.GetObject(GetType(MyFTCRemote.Remote), "tcp://localhost:9999/Remote")
             remote.Notify("SHOWHIDEMW")
-            Assert.Equal("", Program.Window(" - MyFTC", 3))
+            Assert.Equal("", Program.Window(title, 3))
             remote.Notify("nothing")
             remote.Notify("showhidemw")
-            w = Program.Window(" - MyFTC")
+            w = Program.Window(title)
             Assert.NotEqual("", w)
 
             ' Exit: the Save User Settings dialog's Yes saves the user and MyFTC.ini is written.

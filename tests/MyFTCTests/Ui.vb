@@ -14,6 +14,10 @@ Public Module Ui
 
     Public Sub Run(ByVal Body As Action)
         If Host Is Nothing Then
+            ' A program's base folder ends with a separator, which the code's paths rely on; the
+            ' test host's does not.
+            Dim setup As AppDomainSetup = GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain)
+            setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
             Dim ready As New ManualResetEvent(False)
             Dim t As New Thread(Sub()
                                     Control.CheckForIllegalCrossThreadCalls = False

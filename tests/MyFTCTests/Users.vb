@@ -23,10 +23,6 @@ Friend Module App
     Public ReadOnly Property Window As MyFTC.MainWindow
         Get
             If mWindow Is Nothing Then
-                ' A program's base folder ends with a separator, which the code's paths rely on;
-                ' the test host's does not.
-                Dim setup As AppDomainSetup = GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(AppDomain.CurrentDomain)
-                setup.ApplicationBase = Program.Folder.TrimEnd("/"c) & "/"
                 MyFTC.Globals.UserFile = StarterCopy()
                 MyFTC.Globals.OpenUser()
                 mWindow = New MyFTC.MainWindow(False)
