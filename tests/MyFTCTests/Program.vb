@@ -25,14 +25,22 @@ Public Class Program
         info.WorkingDirectory = Folder
         info.UseShellExecute = False
         info.RedirectStandardOutput = True
+        info.RedirectStandardError = True
         info.EnvironmentVariables("MONO_IOMAP") = "all"
+        info.EnvironmentVariables("MONO_WINFORMS_XIM_STYLE") = "disabled"
         Proc = Process.Start(info)
         AddHandler Proc.OutputDataReceived, Sub(s, e)
                                                 SyncLock Out
                                                     Out.AppendLine(e.Data)
                                                 End SyncLock
                                             End Sub
+        AddHandler Proc.ErrorDataReceived, Sub(s, e)
+                                               SyncLock Out
+                                                   Out.AppendLine(e.Data)
+                                               End SyncLock
+                                           End Sub
         Proc.BeginOutputReadLine()
+        Proc.BeginErrorReadLine()
     End Sub
 
     Public ReadOnly Property Output As String
