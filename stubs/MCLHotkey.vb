@@ -62,15 +62,20 @@ Namespace MCLHotkey
 
         Public Sub HotkeyWaitCallback(ByVal Pressed As ManualResetEvent, ByVal ExecuteOnlyOnce As Boolean)
             Dim context As SynchronizationContext = SynchronizationContext.Current
-            ThreadPool.RegisterWaitForSingleObject(Pressed, _
-                Sub(state, timedOut)
-                    Pressed.Reset()
-                    If context Is Nothing Then
-                        RaiseEvent HotkeyPressed(Me, EventArgs.Empty)
-                    Else
-                        context.Post(Sub(s) RaiseEvent HotkeyPressed(Me, EventArgs.Empty), Nothing)
-                    End If
-                End Sub, Nothing, -1, ExecuteOnlyOnce)
+            ' One waiting thread, so that each press is raised once.
+            Dim waiter As New Thread(Sub()
+                                         Do
+                                             Pressed.WaitOne()
+                                             Pressed.Reset()
+                                             If context Is Nothing Then
+                                                 RaiseEvent HotkeyPressed(Me, EventArgs.Empty)
+                                             Else
+                                                 context.Post(Sub(s) RaiseEvent HotkeyPressed(Me, EventArgs.Empty), Nothing)
+                                             End If
+                                         Loop Until ExecuteOnlyOnce
+                                     End Sub)
+            waiter.IsBackground = True
+            waiter.Start()
         End Sub
     End Class
 End Namespace

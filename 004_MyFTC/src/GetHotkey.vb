@@ -21,7 +21,7 @@ Public Class GetHotkey
         If chkAlt.Checked = True Then bytModifier += 4
         If chkWin.Checked = True Then bytModifier += 8
 
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
 

@@ -70,6 +70,7 @@ Public Class Globals
             Case "SHOWHIDEMW" : Start.MainForm.ToggleVisibility()
             Case "SHOWHIDEWP"
                 Abbr.WordPredEnabled = Not Abbr.WordPredEnabled
+                Start.MainForm.MainText.Focus()
         End Select
     End Sub
 

@@ -681,6 +681,8 @@ NextJ2:
 
     Private Sub HotkeyWP_HotkeyPressed(ByVal sender As Object, ByVal e As System.EventArgs) Handles HotkeyWP.HotkeyPressed
         If Not IsNothing(Abbr.WPWin) Then Abbr.WordPredEnabled = Not Abbr.WordPredEnabled
+        ' Showing the suggestions takes the focus (Mono): it goes back to the text being typed.
+        MainText.Focus()
     End Sub
 
     Private Sub HotkeyWPPos_HotkeyPressed(ByVal sender As Object, ByVal e As System.EventArgs) Handles HotKeyWPPos.HotkeyPressed

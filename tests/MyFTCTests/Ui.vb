@@ -65,7 +65,8 @@ Public Module Ui
     End Sub
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms
+        ' The newest dialog first: it is the one in front.
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
             If f.Modal AndAlso f.Visible Then
                 If Steps.Count > 0 AndAlso Not Answered.Contains(f) Then
                     Answered.Add(f)
