@@ -132,9 +132,8 @@ Public Class Abbreviations
 		End Get
 		Set(ByVal value As WordsWindow.Position)
 			WPWin.WindowPosition = value
-			' Any position other than zero starts the timer, and SetWPPos is cleared 5000 ms
-			' later.
-			If value Then SetWPPosTimer.Start()
+			' Every position starts the timer, and SetWPPos is cleared 5000 ms later.
+			SetWPPosTimer.Start()
 		End Set
 	End Property
 

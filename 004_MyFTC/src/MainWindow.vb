@@ -105,9 +105,9 @@ Partial Friend Class MainWindow
                 ElseIf (KeyCode = aryHotkeys(2, 0)) And (Shift = aryHotkeys(2, 1)) Then
                     chkReadMode.Checked = Not chkReadMode.Checked
                 ElseIf ((KeyCode = 13) AndAlso SpeakOmReturn) And (MainText.Text.Length > 0) Then
-                    ' Enter speaks from the last carriage return before the caret up to the caret.
+                    ' Enter speaks from the last line feed before the caret up to the caret.
                     ' e.Handled stays False so the newline is still typed.
-                    Dim intStart As Integer = MainText.Text.Substring(0, MainText.SelectionStart).LastIndexOf(Microsoft.VisualBasic.vbCr)
+                    Dim intStart As Integer = MainText.Text.Substring(0, MainText.SelectionStart).LastIndexOf(Microsoft.VisualBasic.vbLf)
                     If intStart < 0 Then intStart = 0
                     SpeakText(MainText.Text.Substring(intStart, MainText.SelectionStart - intStart))
                     e.Handled = False

@@ -86,6 +86,69 @@ Public Class ProgramTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SpeakOnReturnTextAndWaveFilesWordPredictionInvalidXmlAndShowHide()
+        Dim user As String = StarterCopy()
+        File.WriteAllText(user, File.ReadAllText(user).Replace("SpeakOnReturn=""False""", "SpeakOnReturn=""True"""))
+        Dim saved As String = Path.ChangeExtension(user, ".txt"), wave As String = Path.ChangeExtension(user, ".wav")
+        Using app As New Program(Ini(user, 30, 40, 640, 480))
+            Dim title As String = Path.GetFileNameWithoutExtension(user) & " - MyFTC"
+            Dim w As String = Program.Window(title)
+            Program.Click(w, 300, 350)
+            ' Speak on Return speaks the line just ended.
+            Program.Type(w, "one")
+            Program.Keys(w, "Return")
+            Program.Type(w, "two")
+            Program.Keys(w, "Return")
+            Assert.True(app.WaitFor("two"), app.Output)
+            Assert.Equal(1, Text.RegularExpressions.Regex.Matches(app.Output, "one").Count)
+            Program.Keys(w, "ctrl+shift+s")
+            Dim dlg As String = Program.Window("Save Text File As")
+            Program.Type(dlg, saved)
+            Program.Keys(dlg, "Return")
+            Assert.NotEqual("", Program.Window(Path.GetFileName(saved)))
+
+            ' File > Speak To Wave File (clicked: under Mono a menu's access key also reaches the
+            ' text) writes the text as speech.
+            Program.Click(w, 35, 12)
+            Program.Click(w, 90, 177)
+            dlg = Program.Window("Save Text File As")
+            Program.Type(dlg, wave)
+            Program.Keys(dlg, "Return")
+            Dim until As Date = Now.AddSeconds(15)
+            Do While Not (File.Exists(wave) AndAlso New FileInfo(wave).Length > 10000) AndAlso Now < until
+                Threading.Thread.Sleep(200)
+            Loop
+            Assert.True(File.Exists(wave) AndAlso New FileInfo(wave).Length > 10000)
+
+            ' Toggle Word Prediction, then a digit picks a suggestion in the typed case; Set WP
+            ' Position, then 4, sends the suggestions to the bottom right corner.
+            Program.Keys(w, "ctrl+alt+w")
+            Program.Type(w, "Th")
+            Threading.Thread.Sleep(500)
+            Program.Type(w, "1")
+            Threading.Thread.Sleep(800)
+            Program.Keys(w, "ctrl+alt+p", "4")
+            Dim screen As String() = Program.Xdo("getdisplaygeometry").Split(" "c)
+            Dim corner As Boolean = False
+            For Each id As String In Program.Xdo("search --onlyvisible --name ^$").Split(ControlChars.Lf)
+                Dim at As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(Program.Xdo("getwindowgeometry " & id), "Position: (\d+),(\d+)")
+                If at.Success AndAlso CInt(at.Groups(1).Value) > CInt(screen(0)) \ 2 AndAlso CInt(at.Groups(2).Value) > CInt(screen(1)) \ 2 Then corner = True
+            Next
+            Assert.True(corner)
+            Program.Keys(w, "ctrl+shift+s")
+            Threading.Thread.Sleep(500)
+            Assert.Equal("one" & vbLf & "two" & vbLf & "The ", File.ReadAllText(saved))
+
+            ' Malformed markup is reported, then the Show/Hide hotkey hides the window.
+            Program.Type(w, "<b")
+            Program.Keys(w, "F9")
+            Program.Keys(Program.Window("Speak Error"), "Return")
+            Program.Keys(w, "ctrl+alt+h")
+            Assert.Equal("", Program.Window(title, 3))
+        End Using
+    End Sub
+
     Shared Sub New()
         ChannelServices.RegisterChannel(New Tcp.TcpClientChannel(), False)
     End Sub
