@@ -1,6 +1,9 @@
 Imports System.Diagnostics
 Imports System.Threading
 
+' The program's windows and the in-process ones share one display, keyboard and pointer.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' MyFTC.exe started from the test output folder on the test's display, as a user starts it, with
 ''' xdotool for the keyboard. What it prints is kept in Output.
