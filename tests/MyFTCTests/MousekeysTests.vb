@@ -69,13 +69,13 @@ Public Class MousekeysTests
     <Fact>
     Public Sub KeysMoveThePointerWithAccelerationHoldTheButtonAndToggle()
         Ui.Run(Sub()
+                   Dim handler As Reflection.MethodInfo = GetType(Globals).Assembly.GetType("MyFTC.Keyboard").GetMethod("KBH_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
                    Dim w As MainWindow = App.Window
                    Dim mk As Mousekeys.Main = Globals.MK
                    mk.Enabled = True
                    mk.HKEnabled = True
                    mk.intMaxSpeed = 10
                    mk.intAcceleration = 0
-                   Dim handler As Reflection.MethodInfo = GetType(Globals).Assembly.GetType("MyFTC.Keyboard").GetMethod("KBH_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
                    Dim press As Func(Of Keys, Boolean) = Function(k)
                                                              Dim e As New KeyboardHookClass.KBHookEventArgs With {.KeyCode = k}
                                                              handler.Invoke(Nothing, New Object() {e})
