@@ -92,6 +92,15 @@ Public Class GetAbbreviation
         Return True
     End Function
 
+    ''' <summary>
+    ''' Mono raises Validating only for a box that causes validation itself: closing checks both,
+    ''' unless cancelled.
+    ''' </summary>
+    Private Sub GetAbbreviation_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If DialogResult <> DialogResult.Cancel Then Abbr_Validating(txtAbbr, e)
+        If DialogResult <> DialogResult.Cancel And Not e.Cancel Then txtPhrase_Validating(txtPhrase, e)
+    End Sub
+
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Me.Close()
     End Sub

@@ -124,7 +124,6 @@ Public Class EditorTests
                    ed.lsvHotkeys.Items(3).Selected = True
                    Ui.Answer(Pick("J", False, True, offered))
                    ed.btnChange.PerformClick()
-                   Console.Error.WriteLine("DBG " & String.Join(",", ed.lsvHotkeys.SelectedIndices.Cast(Of Integer)) & " " & String.Join(",", offered) & " " & String.Join(";", ed.lsvHotkeys.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(",", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text)))))
                    Assert.Equal({"J", "□", "□", "■", "□"}, ed.lsvHotkeys.Items(3).SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text).ToArray())
                    ' F12 and Win: F12 only for the program's own keys, Win only for the global ones.
                    Assert.Equal({"True/False", "False/True"}, offered)
@@ -214,6 +213,15 @@ Public Class EditorTests
                    Ui.Answer(Abbreviate("gn ", "good nap "), Press("OK"), Press("Cancel"))
                    ed.btnAdd.PerformClick()
                    Assert.Contains("Abbreviation Exist", Ui.Captions)
+                   ' OK with an invalid abbreviation keeps the box open.
+                   Dim stays As Boolean
+                   Ui.Answer(Sub(f)
+                                 Abbreviate("a b", "x")(f)
+                                 stays = f.Visible
+                                 Press("Cancel")(f)
+                             End Sub)
+                   ed.btnAdd.PerformClick()
+                   Assert.True(stays)
                    SelectItem(ed.lsvAbbreviations, "gn ")
                    Ui.Answer(Abbreviate("gn", "good night all "))
                    ed.btnEdit.PerformClick()
