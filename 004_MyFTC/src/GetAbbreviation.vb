@@ -93,16 +93,18 @@ Public Class GetAbbreviation
     End Function
 
     ''' <summary>
-    ''' Mono raises Validating only for a box that causes validation itself: closing checks both,
-    ''' unless cancelled.
+    ''' Mono raises Validating only for a box that causes validation itself: OK checks both as the
+    ''' box closes.
     ''' </summary>
     Private Sub GetAbbreviation_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If DialogResult <> DialogResult.Cancel Then Abbr_Validating(txtAbbr, e)
-        If DialogResult <> DialogResult.Cancel And Not e.Cancel Then txtPhrase_Validating(txtPhrase, e)
+        If DialogResult <> DialogResult.OK Then Exit Sub
+        Abbr_Validating(txtAbbr, e)
+        If Not e.Cancel Then txtPhrase_Validating(txtPhrase, e)
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Me.Close()
+        ' A refused OK has reset DialogResult: the box stays open.
+        If DialogResult = DialogResult.OK Then Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
