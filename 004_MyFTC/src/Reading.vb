@@ -91,12 +91,12 @@ Public Class Reading
         End Select
 
         ' Create new variables for the begining and ending of a word.
-        Dim Seperators() As Char = {" "c, vbCr}
+        Dim Seperators() As Char = {" "c, ControlChars.Lf}
         Dim SelectionEnd, SelectionStart As Integer
 
         ' Select the word.
         SelectionStart = tb.Text.Substring(0, tb.SelectionStart).LastIndexOfAny(Seperators) + 1
-        ' Words end at a space or carriage return. For "hi there" with the caret at 4, start is 3
+        ' Words end at a space or line feed. For "hi there" with the caret at 4, start is 3
         ' and end is 8, which selects "there".
         SelectionEnd = tb.Text.IndexOfAny(Seperators, tb.SelectionStart)
         If SelectionEnd = -1 Then SelectionEnd = tb.TextLength

@@ -28,6 +28,14 @@ Public Class MainWindowTests
                    App.KeyDown(Keys.Up)
                    App.KeyDown(Keys.Right)
                    Assert.Equal("n", w.MainText.SelectedText)
+                   ' By words a line break ends a word too: Enter speaks "two" and selects "Three".
+                   w.MainText.Text = "One two" & vbLf & "Three four"
+                   App.KeyDown(Keys.D2)
+                   App.KeyDown(Keys.Up)
+                   App.KeyDown(Keys.Right)
+                   Assert.Equal("two", w.MainText.SelectedText)
+                   App.KeyDown(Keys.Enter)
+                   Assert.Equal("Three", w.MainText.SelectedText)
                    ' The ReadMode hotkey (F12 in the starter user) turns it off; another window too.
                    App.KeyDown(Keys.F12)
                    Assert.False(w.chkReadMode.Checked)
