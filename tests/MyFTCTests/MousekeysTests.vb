@@ -93,13 +93,19 @@ Public Class MousekeysTests
                    Assert.True(mk.LButtonDown)
                    press(Keys.Decimal)
                    Assert.False(mk.LButtonDown)
-                   ' NumLock turns the keys off as its light goes off.
-                   press(Keys.NumLock)
-                   Assert.Equal(Control.IsKeyLocked(Keys.NumLock), mk.HKEnabled)
-                   Assert.Equal(If(mk.HKEnabled, "Dis&able", "En&able"), mk.mnuToggle.Text)
-                   mk.HKEnabled = False
+                   ' Scroll Lock, the starter user's toggle key, turns the keys off and on again.
+                   Assert.True(press(Keys.Scroll))
+                   Assert.False(mk.HKEnabled)
+                   Assert.Equal("En&able", mk.mnuToggle.Text)
                    Assert.False(press(Keys.NumPad8))
                    Assert.Equal(New Point(301, 297), Cursor.Position)
+                   press(Keys.Scroll)
+                   Assert.True(mk.HKEnabled)
+                   ' A NumLock toggle key follows its light and is passed on.
+                   mk.aryHotkeys(15, 4) = CInt(Keys.NumLock)
+                   Assert.False(press(Keys.NumLock))
+                   mk.aryHotkeys(15, 4) = CInt(Keys.Scroll)
+                   Assert.Equal(Control.IsKeyLocked(Keys.NumLock), mk.HKEnabled)
                End Sub)
     End Sub
 End Class
