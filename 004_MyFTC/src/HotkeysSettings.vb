@@ -122,7 +122,7 @@ Class HotkeysSettings
         Me.Close()
     End Sub
 
-    Private Sub HotkeysSettings_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
+    Private Sub HotkeysSettings_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested, lsvHotkeys.HelpRequested, btnChange.HelpRequested, btnOK.HelpRequested, btnCancel.HelpRequested
         Help.ShowHelp(Me, Workingdir & "MYFTC HELP.CHM", _
             "MYFTC HELP.CHM::/hotkey_settings.htm")
     End Sub

@@ -217,7 +217,7 @@ AddAgain:
         End If
     End Sub
 
-    Private Sub PhrasesEditor_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
+    Private Sub PhrasesEditor_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested, trvPhrases.HelpRequested, btnAdd.HelpRequested, btnDelete.HelpRequested, btnRename.HelpRequested, btnImport.HelpRequested, btnOK.HelpRequested, btnCancel.HelpRequested
         Help.ShowHelp(Me, Globals.Workingdir & "MYFTC HELP.CHM", "MYFTC HELP.CHM::/phrase_editor.htm")
     End Sub
 End Class

@@ -70,7 +70,7 @@ Public Class VoiceSettings : Inherits System.Windows.Forms.Form
         Me.Hide()
     End Sub
 
-    Private Sub VoiceSettings_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
+    Private Sub VoiceSettings_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested, cmbVoice.HelpRequested, cmbOutput.HelpRequested, tkbVolume.HelpRequested, tkbRate.HelpRequested, chkSpeakOnReturn.HelpRequested, btnOK.HelpRequested, btnCancel.HelpRequested
         Help.ShowHelp(Me, Workingdir & "MYFTC HELP.CHM", "MYFTC HELP.CHM::/voice_settings.htm")
     End Sub
 End Class

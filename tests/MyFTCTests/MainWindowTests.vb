@@ -127,7 +127,8 @@ Public Class MainWindowTests
                    App.Window.mnuHelpContents.PerformClick()
                    For Each dlg As Form In New Form() {New PhrasesEditor, New HotkeysSettings, New VoiceSettings(0, 100, 0, 0, False)}
                        dlg.Show()
-                       GetType(Control).GetMethod("OnHelpRequested", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, New Object() {New HelpEventArgs(Point.Empty)})
+                       ' Mono raises F1's HelpRequested on the focused control alone.
+                       GetType(Control).GetMethod("OnHelpRequested", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg.ActiveControl, New Object() {New HelpEventArgs(Point.Empty)})
                        dlg.Close()
                    Next
                    Ui.Pump(3000)
