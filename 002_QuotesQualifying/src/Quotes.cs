@@ -48,6 +48,8 @@ namespace QuotesQualifying
                             {
                                 Fields.Add(Line.Substring(1, EndPos - 1));
                                 Line = Line.Substring(EndPos + 2);
+                                // A separator at the very end leaves one more, empty, field.
+                                if (Line == "") Fields.Add("");
                                 break;
                             }
                             else
@@ -65,6 +67,7 @@ namespace QuotesQualifying
                 {
                     Fields.Add(Line.Substring(0, Line.IndexOf(Seperator)));
                     Line = Line.Substring(Line.IndexOf(Seperator) + 1);
+                    if (Line == "") Fields.Add("");
                 }
                 else
                 {

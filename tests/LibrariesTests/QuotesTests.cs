@@ -10,6 +10,8 @@ public class QuotesTests
         Assert.Equal(new[] { "a", "b|c", "say \"hi\"", "", "d" },
             Quotes.Split("a|\"b|c\"|\"say \"\"hi\"\"\"||d", '|'));
         Assert.Equal(new[] { "x", "" }, Quotes.Split("\"x\"|\"\"", '|'));
+        Assert.Equal(new[] { "a", "" }, Quotes.Split("a|", '|'));
+        Assert.Equal(new[] { "x", "" }, Quotes.Split("\"x\"|", '|'));
     }
 
     [Theory]
