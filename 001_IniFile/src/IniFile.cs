@@ -73,10 +73,11 @@ namespace IniFile
 	                    if (Lines[SectionIndices[0, i]].IndexOf("(Custom Section)") == -1)
 	                    {
 	                        // Standard section: the name is the text between the leading "[" and
-	                        // the first "]", so "[Main]" gives "Main". SplitLines reads from the
-	                        // line after the header through the section's last line. A repeated
-	                        // section name makes Hashtable.Add throw.
-	                        this.hshFile.Add(Lines[SectionIndices[0, i]].Trim().Substring(1, Lines[SectionIndices[0, i]].Trim().IndexOf("]") - 1), this.SplitLines(Lines, SectionIndices[0, i] + 1, SectionIndices[1, i]));
+	                        // the first "]", so "[Main]" gives "Main"; a header with no "]" is read
+	                        // to its end. SplitLines reads from the line after the header through
+	                        // the section's last line. A repeated section name makes Hashtable.Add
+	                        // throw.
+	                        this.hshFile.Add(Lines[SectionIndices[0, i]].Trim().Substring(1, (Lines[SectionIndices[0, i]].Trim() + "]").IndexOf("]") - 1), this.SplitLines(Lines, SectionIndices[0, i] + 1, SectionIndices[1, i]));
 	                        //Add the Section is standard form format (contains Key=Value)
 	                    }
 	                    else
@@ -91,9 +92,9 @@ namespace IniFile
 	                        {
 	                            string[] CurrentLine = Quotes.Split(SectionContents[j], this.chrSeperator);
 	                            // Each row is split on the separator, and the array's column count
-	                            // is reset to that row's field count. Rows with fewer fields than
-	                            // the widest row leave their extra cells null.
-	                            SectionContents2 = (string[,])Utils.CopyArray(SectionContents2, new string[SectionContents2.GetUpperBound(0) + 1, CurrentLine.GetUpperBound(0) + 1]);
+	                            // grows to the widest row so far (the first row sets it). Rows with
+	                            // fewer fields than the widest row leave their extra cells null.
+	                            SectionContents2 = (string[,])Utils.CopyArray(SectionContents2, new string[SectionContents2.GetUpperBound(0) + 1, (j == 0 ? CurrentLine.GetUpperBound(0) : Math.Max(SectionContents2.GetUpperBound(1), CurrentLine.GetUpperBound(0))) + 1]);
 	                            for (int k = 0; k <= CurrentLine.GetUpperBound(0); k++)
 	                            {
 	                                SectionContents2[j, k] = CurrentLine[k];
@@ -101,7 +102,7 @@ namespace IniFile
 	                        }
 	                        // The name is still cut at the first "]", so the " (Custom Section)"
 	                        // marker is not part of the stored key.
-	                        this.hshFile.Add(Lines[SectionIndices[0, i]].Trim().Substring(1, Lines[SectionIndices[0, i]].Trim().IndexOf(']') - 1), SectionContents2);
+	                        this.hshFile.Add(Lines[SectionIndices[0, i]].Trim().Substring(1, (Lines[SectionIndices[0, i]].Trim() + "]").IndexOf(']') - 1), SectionContents2);
 	                        //Add the section Custom Section with the first option as [Section] (Custom Section)
 	                    }
 	                }
@@ -264,10 +265,29 @@ namespace IniFile
 	                this.hshFile.Add(Section, new Hashtable());
 	            }
 	            object section = this.hshFile[Section];
+	            if (section is string[,])
+	            {
+	                // A custom section holds the key in its first column and the value in its
+	                // second: the key's row is updated, or a row is added at the end.
+	                string[,] Rows = (string[,])section;
+	                for (int i = 0; i <= Rows.GetUpperBound(0); i++)
+	                {
+	                    if (Rows[i, 0] == key)
+	                    {
+	                        Rows[i, 1] = value;
+	                        return;
+	                    }
+	                }
+	                string[,] Added = new string[Rows.GetUpperBound(0) + 2, Rows.GetUpperBound(1) + 1];
+	                Array.Copy(Rows, Added, Rows.Length);
+	                Added[Rows.GetUpperBound(0) + 1, 0] = key;
+	                Added[Rows.GetUpperBound(0) + 1, 1] = value;
+	                this.hshFile[Section] = Added;
+	                return;
+	            }
 	            object[] args = new object[] { key, value };
 	            // This sets the value through the section's indexer, so an existing key is
-	            // overwritten rather than duplicated. If the section is custom, the call goes to
-	            // the array's indexer instead.
+	            // overwritten rather than duplicated.
 	            NewLateBinding.LateIndexSetComplex(section, args, null, false, true);
 	        }
 	        /// <summary>
@@ -326,69 +346,75 @@ namespace IniFile
 	            // Sections come out in Hashtable order, so the order from the original file is not
 	            // kept.
 	            IEnumerator MasterEnum = this.hshFile.GetEnumerator();
-	            while (MasterEnum.MoveNext())
+	            try
 	            {
-	                DictionaryEntry Entry;
-	                // Enumerator the Hashtable Items
-	                object current = MasterEnum.Current;
-	                Entry = (current == null ? default(DictionaryEntry) : (DictionaryEntry)current);
+	                while (MasterEnum.MoveNext())
+	                {
+	                    DictionaryEntry Entry;
+	                    // Enumerator the Hashtable Items
+	                    object current = MasterEnum.Current;
+	                    Entry = (current == null ? default(DictionaryEntry) : (DictionaryEntry)current);
 
-	                // Only an exact Hashtable is written as key=value lines. Any other value type
-	                // is written as a custom section.
-	                if (Entry.Value.GetType() == typeof(Hashtable))
-	                {
-	                    //handle section type section
-	                    this.sw.WriteLine(Operators.ConcatenateObject(Operators.ConcatenateObject("[", Entry.Key), "]"));
-	                    //Write the section header
-	                    IEnumerator CE = null;
-	                    //SE: SubEntry CE:ContentsEnumerator
-	                    try
+	                    // Only an exact Hashtable is written as key=value lines. Any other value type
+	                    // is written as a custom section.
+	                    if (Entry.Value.GetType() == typeof(Hashtable))
 	                    {
-	                        CE = ((IEnumerable)Entry.Value).GetEnumerator();
-	                        // Enumerate the Sub-Hashtables
-	                        while (CE.MoveNext())
+	                        //handle section type section
+	                        this.sw.WriteLine(Operators.ConcatenateObject(Operators.ConcatenateObject("[", Entry.Key), "]"));
+	                        //Write the section header
+	                        IEnumerator CE = null;
+	                        //SE: SubEntry CE:ContentsEnumerator
+	                        try
 	                        {
-	                            DictionaryEntry SE;
-	                            current = CE.Current;
-	                            SE = (current == null ? default(DictionaryEntry) : (DictionaryEntry)current);
-	                            // Values are always written wrapped in double quotes. A null value
-	                            // in the table would fail at Entry.Value.GetType() on the outer
-	                            // level only.
-	                            this.sw.WriteLine(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(SE.Key, "="), '"'), SE.Value), '"'));
+	                            CE = ((IEnumerable)Entry.Value).GetEnumerator();
+	                            // Enumerate the Sub-Hashtables
+	                            while (CE.MoveNext())
+	                            {
+	                                DictionaryEntry SE;
+	                                current = CE.Current;
+	                                SE = (current == null ? default(DictionaryEntry) : (DictionaryEntry)current);
+	                                // Values are always written wrapped in double quotes. A null value
+	                                // in the table would fail at Entry.Value.GetType() on the outer
+	                                // level only.
+	                                this.sw.WriteLine(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(SE.Key, "="), '"'), SE.Value), '"'));
+	                            }
+	                        }
+	                        finally
+	                        {
+	                            if (CE is IDisposable)
+	                            {
+	                                ((IDisposable)CE).Dispose();
+	                            }
 	                        }
 	                    }
-	                    finally
+	                    else
 	                    {
-	                        if (CE is IDisposable)
+	                        //handle custom sections in Array form
+	                        this.sw.WriteLine(Operators.ConcatenateObject(Operators.ConcatenateObject("[", Entry.Key), "] (Custom Section)"));
+	                        object[] quoteArgs = new object[] { Entry.Value, this.chrSeperator };
+	                        bool[] copyBack = new bool[] { true, true };
+	                        // GetQuoteString is called by late binding with copy-back enabled, so it
+	                        // may change the separator argument.
+	                        object quoteString = NewLateBinding.LateGet(null, typeof(Quotes), "GetQuoteString", quoteArgs, null, null, copyBack);
+	                        if (copyBack[1])
 	                        {
-	                            ((IDisposable)CE).Dispose();
+	                            // A separator changed by GetQuoteString is copied back into
+	                            // chrSeperator and used for the sections that follow.
+	                            this.chrSeperator = (char)Conversions.ChangeType(quoteArgs[1], typeof(char));
 	                        }
+	                        this.sw.WriteLine(quoteString);
 	                    }
+	                    //Add a blank line to separate the sections
+	                    this.sw.WriteLine();
 	                }
-	                else
-	                {
-	                    //handle custom sections in Array form
-	                    this.sw.WriteLine(Operators.ConcatenateObject(Operators.ConcatenateObject("[", Entry.Key), "] (Custom Section)"));
-	                    object[] quoteArgs = new object[] { Entry.Value, this.chrSeperator };
-	                    bool[] copyBack = new bool[] { true, true };
-	                    // GetQuoteString is called by late binding with copy-back enabled, so it
-	                    // may change the separator argument.
-	                    object quoteString = NewLateBinding.LateGet(null, typeof(Quotes), "GetQuoteString", quoteArgs, null, null, copyBack);
-	                    if (copyBack[1])
-	                    {
-	                        // A separator changed by GetQuoteString is copied back into
-	                        // chrSeperator and used for the sections that follow.
-	                        this.chrSeperator = (char)Conversions.ChangeType(quoteArgs[1], typeof(char));
-	                    }
-	                    this.sw.WriteLine(quoteString);
-	                }
-	                //Add a blank line to separate the sections
-	                this.sw.WriteLine();
 	            }
-	            // Only this call flushes the buffered output. Close must be called, or no changes
-	            // reach the disk.
-	            this.sw.Close();
-	            //Close the file
+	            finally
+	            {
+	                // Only this call flushes the buffered output and frees the file, also when a section
+	                // fails to write. Close must be called, or no changes reach the disk.
+	                this.sw.Close();
+	                //Close the file
+	            }
 	        }
 	    #endregion
 	}

@@ -102,7 +102,8 @@ namespace QuotesQualifying
             {
                 for (int j = 0; j <= StrArray.GetUpperBound(1); j++)
                 {
-                    Line = Line + Quote + StrArray[i, j].Replace(Quote, Quote + Quote) + Quote;
+                    // A cell left null (a short row of a loaded section) is written as an empty field.
+                    Line = Line + Quote + (StrArray[i, j] ?? "").Replace(Quote, Quote + Quote) + Quote;
                     if (j != StrArray.GetUpperBound(1))
                         Line += Seperator.ToString();
                 }

@@ -25,6 +25,7 @@ public class IniFileTests : IDisposable
         Assert.Equal("2", ini.GetKey("Voice", "Rate"));
         var keys = (string[,])ini.GetCustomSection("Keys");
         Assert.Equal("e|f", keys[1, 1]);
+        Assert.Equal("c", keys[0, 2]);   // a shorter row after a longer one loses no column
         Assert.Equal(new[] { "Keys", "Voice" }, ini.GetSections().Cast<string>().OrderBy(s => s));
         Assert.Equal(new[] { "Index", "Rate" }, ini.GetKeys("Voice").Cast<string>().OrderBy(s => s));
         Assert.True(ini.ContainsKey("Voice", "Rate"));
@@ -33,7 +34,9 @@ public class IniFileTests : IDisposable
 
         ini.SetKey("Voice", "Index", "4");
         ini.SetKey("Options", "AlwaysSave", "True");
-        ini.SetCustomSection("Keys", new string[,] { { "x", "y" } });
+        ini.SetCustomSection("Rows", new string[,] { { "x", "y" } });
+        ini.SetKey("Keys", "d", "g");    // a custom section's key is its first column
+        ini.SetKey("Keys", "h", "i");
         ini.RemoveKey("Voice", "Rate");
         ini.Close();
 
@@ -41,7 +44,9 @@ public class IniFileTests : IDisposable
         Assert.Equal("4", back.GetKey("Voice", "Index"));
         Assert.Equal("True", back.GetKey("Options", "AlwaysSave"));
         Assert.False(back.ContainsKey("Voice", "Rate"));
-        Assert.Equal("y", ((string[,])back.GetCustomSection("Keys"))[0, 1]);
+        Assert.Equal("y", ((string[,])back.GetCustomSection("Rows"))[0, 1]);
+        var keysBack = (string[,])back.GetCustomSection("Keys");
+        Assert.Equal(new[] { "a", "b", "c", "d", "g", "", "h", "i", "" }, keysBack.Cast<string>());
     }
 
     [Fact]
