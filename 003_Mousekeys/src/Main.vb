@@ -25,8 +25,10 @@ Public Partial Class Main
 
         InitializeComponent()
 
-        ' Left is the active button until changed.
+        ' Left is the active button, and the keys are on, until changed: the tray menu starts
+        ' with Disable.
         LButton = True
+        HKEnabled = True
         Enabled = MousekeysEnabled
         intMaxSpeed = MaxSpeed
         intAcceleration = Acceleration
@@ -83,8 +85,14 @@ Public Partial Class Main
     End Function
 
     Public Sub SetIcon()
+        ' The icon replaced is disposed once the new one is shown.
+        Dim OldIcon As Icon = TrayIcon.Icon
         'If hotkey functions are disabled, set icon to disabled icon
-        If Not HKEnabled Then TrayIcon.Icon = New Icon(WorkingDir & "Icons\Disabled.ico") : Exit Sub
+        If Not HKEnabled Then
+            TrayIcon.Icon = New Icon(WorkingDir & "Icons\Disabled.ico")
+            If Not IsNothing(OldIcon) Then OldIcon.Dispose()
+            Exit Sub
+        End If
 
         Dim zone1, zone2, zone3 As Byte
 
@@ -109,6 +117,7 @@ Public Partial Class Main
         ' taking precedence; left held plus middle active gives "201.ico".
         TrayIcon.Icon = New Icon(String.Format("{0}Icons\{1}{2}{3}.ico", _
            WorkingDir, zone1, zone3, zone2))
+        If Not IsNothing(OldIcon) Then OldIcon.Dispose()
 
     End Sub
 

@@ -27,15 +27,17 @@ Public Class MousekeysTests
                    Next
                    ' Only these two icons exist there: any other name would not load.
                    Dim mk As New Mousekeys.Main(True, 10, 2, Nothing) With {.WorkingDir = folder & "/"}
+                   ' The keys start on, as the menu's Disable says.
+                   Assert.True(mk.HKEnabled)
+                   Assert.Equal("Dis&able", mk.mnuToggle.Text)
                    mk.LButtonDown = True
                    mk.MButton = True
                    mk.mnuToggle.PerformClick()
-                   Assert.True(mk.HKEnabled)
-                   Assert.Equal("Dis&able", mk.mnuToggle.Text)
-                   mk.mnuToggle.PerformClick()
                    Assert.False(mk.HKEnabled)
                    Assert.Equal("En&able", mk.mnuToggle.Text)
-                   mk.HKEnabled = True
+                   mk.mnuToggle.PerformClick()
+                   Assert.True(mk.HKEnabled)
+                   Assert.Equal("Dis&able", mk.mnuToggle.Text)
                    mk.RButton = True
                    Assert.Throws(Of FileNotFoundException)(Sub() mk.SetIcon())
                End Sub)
