@@ -61,6 +61,8 @@ Public Class Abbreviations
 			' gives "He" & "llo" = "Hello".
 			If Keyboard.CapsLockOn Then Word = Buf.Substring(0, Buf.Length - 1) & Word.Substring(Buf.Length - 1).ToUpper Else If Not Char.IsUpper(Word.Chars(0)) Then Word = Buf.Substring(0, Buf.Length - 1) & Word.Substring(Buf.Length - 1)
 
+			' The word is replaced, so its letters and digit leave the buffer, as an abbreviation's do.
+			ClearBuffer(False)
 			CheckAbbr = BkspCount & Word & " "
 		Else
 			CheckAbbr = Nothing

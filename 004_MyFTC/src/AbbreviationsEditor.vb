@@ -54,8 +54,14 @@ Public Class AbbreviationsEditor
         Editor.Abbreviation = lsvAbbreviations.SelectedItems(0).Text
         Editor.Phrase = lsvAbbreviations.SelectedItems(0).SubItems(1).Text
         If Editor.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' Removing the old key first lets an edit rename the abbreviation; if the new name
-            ' matches another entry, Add throws.
+            If Editor.Abbreviation <> lsvAbbreviations.SelectedItems(0).Text AndAlso Abbr.ContainsKey(Editor.Abbreviation) Then
+                MessageBox.Show("Abbreviation alread exist.  To edit an existing Abbreviation, select the desired abbreviation and click Edit.", "Abbreviation Exist")
+                ' Reopens the editor on the entry, which is kept as it was.
+                btnEdit.PerformClick()
+                Exit Sub
+            End If
+            ' Removing the old key first lets an edit rename the abbreviation; a name that
+            ' matches another entry was refused above.
             Abbr.Remove(lsvAbbreviations.SelectedItems(0).Text)
             Abbr.Add(Editor.Abbreviation, Editor.Phrase)
             PopulateList()

@@ -33,6 +33,8 @@ Public Class GetAbbreviation
     Private Sub Abbr_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtAbbr.Validating
         Dim ErrorMsg As String = ""
 
+        ' A valid entry clears the mark of an earlier error.
+        ErrPro.SetError(txtAbbr, "")
         If Not ValidateAbbr(txtAbbr.Text, ErrorMsg) Then
             ErrPro.SetError(txtAbbr, ErrorMsg)
             txtAbbr.SelectAll()
@@ -44,6 +46,7 @@ Public Class GetAbbreviation
     Private Sub txtPhrase_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtPhrase.Validating
         Dim ErrorMsg As String = ""
 
+        ErrPro.SetError(txtPhrase, "")
         If Not ValidatePhrase(txtPhrase.Text, ErrorMsg) Then
             ErrPro.SetError(txtPhrase, ErrorMsg)
             txtPhrase.SelectAll()

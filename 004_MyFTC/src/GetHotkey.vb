@@ -15,7 +15,9 @@ Public Class GetHotkey
     Private bytKeycode As Byte
 
     Private Sub btnAssign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAssign.Click
-        bytKeycode = cmbKeyNum.SelectedIndex
+        ' With no key chosen there is nothing to assign.
+        If IsNothing(cmbKeyNum.SelectedItem) Then Exit Sub
+        bytKeycode = DirectCast(cmbKeyNum.SelectedItem, HotkeyInput.HotkeyInput.Key).KeyCode
         If chkShift.Checked = True Then bytModifier += 1
         If chkCtrl.Checked = True Then bytModifier += 2
         If chkAlt.Checked = True Then bytModifier += 4
@@ -26,12 +28,14 @@ Public Class GetHotkey
 
 
     ''' <summary>
-    ''' Returns the key code and then the modifier mask; Code 0 preselects no key.
+    ''' Returns the key code and then the modifier mask; Code 0 preselects no key. A box closed
+    ''' without Assign returns Nothing.
     ''' </summary>
     Public Function GetHotkey(Optional ByVal Code As Byte = 0, Optional ByVal Shift As Byte = 0, Optional ByVal GlobalHotKey As Boolean = False) As Byte()
         chkWin.Enabled = GlobalHotKey
-        ' The dialog is reused, so the last hotkey's modifiers are cleared first.
+        ' The dialog is reused, so the last hotkey's modifiers and result are cleared first.
         bytModifier = 0
+        Me.DialogResult = DialogResult.None
         chkShift.Checked = False : chkCtrl.Checked = False : chkAlt.Checked = False : chkWin.Checked = False
         Dim bytAnswer(1) As Byte
 
@@ -69,8 +73,8 @@ Public Class GetHotkey
         End If
         If Shift = 1 Then chkShift.Checked = True
 
-        Me.ShowDialog()
-        bytAnswer(0) = DirectCast(cmbKeyNum.SelectedItem, HotkeyInput.HotkeyInput.Key).KeyCode
+        If Me.ShowDialog() <> DialogResult.OK Then Return Nothing
+        bytAnswer(0) = bytKeycode
         bytAnswer(1) = bytModifier
         Return bytAnswer
     End Function

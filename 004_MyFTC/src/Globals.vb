@@ -130,6 +130,8 @@ Public Class Globals
         ' If the section is absent, aryPronun keeps its previous value.
         If userIni.ContainsSection("Pronunciations") Then aryPronun = userIni.GetCustomSection("Pronunciations")
 
+        ' The last user's Mousekeys leaves the tray: a second tray icon kept the program from ending.
+        If Not IsNothing(MK) Then MK.TrayIcon.Dispose()
         MK = New Mousekeys.Main( _
         userIni.GetKey("Mousekeys Settings", "Enabled"), _
         userIni.GetKey("Mousekeys Settings", "MaxSpeed"), _

@@ -60,6 +60,8 @@ Class HotkeysSettings
             HK = dlgGetHotkey.GetHotkey(CByte(tmpHotkeys(lsvHotkeys.SelectedIndices(0), 0)), _
                                         CByte(tmpHotkeys(lsvHotkeys.SelectedIndices(0), 1)), _
                                         (lsvHotkeys.SelectedItems(0).Text.IndexOf("(G)") >= 0))
+            ' Closed without Assign: the hotkey stays as it was.
+            If IsNothing(HK) Then Exit Sub
 
             'Khwnh c`Keys dzayi`c`cwjhk yp tmpHotkeys, ohj"o oeo`vhk yp lsvHotkeys.
             lsvHotkeys.BeginUpdate()

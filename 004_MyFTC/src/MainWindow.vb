@@ -71,6 +71,7 @@ Partial Friend Class MainWindow
                 Select Case SaveDlg.ShowDialog()
                     Case DialogResult.Cancel
                         e.Cancel = True
+                        SaveDlg.Dispose()
                         Exit Sub
                     Case DialogResult.Yes
                         AlwaysSave = SaveDlg.AlwaysSave
@@ -283,7 +284,10 @@ Partial Friend Class MainWindow
         AddMdiChild()
     End Sub
     Private Sub mnuOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOpen.Click
-        UserFile = GetFileName()
+        Dim FileName As String = GetFileName()
+        ' Cancel keeps the user that is open.
+        If FileName = "CANCEL" Then Exit Sub
+        UserFile = FileName
         OpenUser()
         MainWindow_Load(Nothing, Nothing)
 

@@ -99,6 +99,8 @@ Public Class PhrasesEditor
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+        ' Add, Delete and Rename act on the selected node: with none selected they do nothing.
+        If IsNothing(trvPhrases.SelectedNode) Then Exit Sub
 AddAgain:
         Dim strnewphrase As String
         strnewphrase = InputBox("Enter a new folder name or phrase:", "Add Folder/Phrases", "", -1, -1)
@@ -117,6 +119,7 @@ AddAgain:
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim struponthefloor As String = ""
+        If IsNothing(trvPhrases.SelectedNode) Then Exit Sub
         If trvPhrases.SelectedNode.Nodes.Count = 0 Then
             struponthefloor = "folder or phrase?"
         Else
@@ -201,15 +204,16 @@ AddAgain:
         If dlgFolder.ShowDialog = Windows.Forms.DialogResult.OK Then
             trvPhrases.BeginUpdate()
             trvPhrases.Nodes.Add("Imorted Phrases")
-            ' The import goes under the second root, which OK refuses to save until the user moves
-            ' its contents and removes it.
-            impt.ImportEZK(dlgFolder.SelectedPath, trvPhrases.Nodes(1).Nodes)
+            ' The import goes under the root just added, which OK refuses to save until the user
+            ' moves its contents and removes it.
+            impt.ImportEZK(dlgFolder.SelectedPath, trvPhrases.Nodes(trvPhrases.Nodes.Count - 1).Nodes)
             trvPhrases.EndUpdate()
         End If
     End Sub
 
     Private Sub btnRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRename.Click
         'Renames the selected folder or phrase
+        If IsNothing(trvPhrases.SelectedNode) Then Exit Sub
         Dim strNewPhrase As String = InputBox("Rename Folder or Phrase:", "Rename", trvPhrases.SelectedNode.Text, -1, -1)
         ' An empty entry keeps the old text.
         If strNewPhrase <> "" Then

@@ -83,6 +83,7 @@ Public Class PronunciationsEditor
             lsvPronun.Items.Add(gp.Word).SubItems.Add(gp.Pronunciation)
 
         End If
+        gp.Dispose()
 
     End Sub
 
@@ -105,6 +106,7 @@ Public Class PronunciationsEditor
                 lsvPronun.SelectedItems(0).Remove()
 
             End If
+            gp.Dispose()
 
         Else
             MessageBox.Show("Please select a word.", "No Word Selected")

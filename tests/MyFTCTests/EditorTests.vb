@@ -43,6 +43,12 @@ Public Class EditorTests
                    Ui.Answer(Press("Yes"))
                    ed.btnDelete.PerformClick()
                    Assert.Equal({"Needs", "See you."}, Texts(root.Nodes))
+                   ' With no node selected, Add, Delete and Rename do nothing.
+                   ed.trvPhrases.SelectedNode = Nothing
+                   For Each button As Button In {ed.btnAdd, ed.btnDelete, ed.btnRename}
+                       button.PerformClick()
+                   Next
+                   Assert.Equal({"Needs", "See you."}, Texts(root.Nodes))
 
                    ' Import: each .phr file a folder, its lines from the fourth on, a dot a level down.
                    Dim folder As String = Path.Combine(Path.GetTempPath(), "phr" & Guid.NewGuid().ToString("N").Substring(0, 6))
@@ -124,6 +130,19 @@ Public Class EditorTests
                    ed.lsvHotkeys.Items(3).Selected = True
                    Ui.Answer(Pick("J", False, True, offered))
                    ed.btnChange.PerformClick()
+                   Assert.Equal({"J", "□", "□", "■", "□"}, ed.lsvHotkeys.Items(3).SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text).ToArray())
+                   ' Assign with no key chosen keeps the box open; closed without Assign, the hotkey stays.
+                   Dim stays As Boolean
+                   Ui.Answer(Sub(f)
+                                 Dim g As GetHotkey = DirectCast(f, GetHotkey)
+                                 g.cmbKeyNum.SelectedIndex = -1
+                                 g.chkShift.Checked = True
+                                 g.btnAssign.PerformClick()
+                                 stays = g.Visible
+                                 g.Close()
+                             End Sub)
+                   ed.btnChange.PerformClick()
+                   Assert.True(stays)
                    Assert.Equal({"J", "□", "□", "■", "□"}, ed.lsvHotkeys.Items(3).SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text).ToArray())
                    ' F12 and Win: F12 only for the program's own keys, Win only for the global ones.
                    Assert.Equal({"True/False", "False/True"}, offered)
@@ -229,6 +248,13 @@ Public Class EditorTests
                    ed.btnDelete.PerformClick()
                    Dim result As Hashtable = ed.GetAbbreviations
                    Assert.Equal(2, result.Count)
+                   Assert.Equal("good night all ", result("gn"))
+                   ' Renamed to an abbreviation that exists: refused, and both entries stay.
+                   SelectItem(ed.lsvAbbreviations, "ty ")
+                   Dim asked As Integer = Ui.Captions.Count
+                   Ui.Answer(Abbreviate("gn", "thanks "), Press("OK"), Press("Cancel"))
+                   ed.btnEdit.PerformClick()
+                   Assert.Equal({"Get Abbreviation", "Abbreviation Exist", "Get Abbreviation"}, Ui.Captions.Skip(asked))
                    Assert.Equal("good night all ", result("gn"))
                    Assert.Equal("thank you ", result("ty "))
                    ed.Close()

@@ -25,12 +25,11 @@ Public Class UserFileTests
                    App.Window.mnuOpen.PerformClick()
                    Assert.Equal(4, Globals.Voice.Rate)
                    Assert.StartsWith(Path.GetFileNameWithoutExtension(user) & " - MyFTC", App.Window.Text)
-                   ' Cancel: OpenUser loads nothing and MainWindow_Load meets no user, a
-                   ' NullReferenceException that the application framework drops.
+                   ' Cancel keeps the user that is open.
                    Ui.Answer(Press("Cancel"))
-                   Assert.Throws(Of NullReferenceException)(Sub() App.Window.mnuOpen.PerformClick())
+                   App.Window.mnuOpen.PerformClick()
                    Assert.Equal(4, Globals.Voice.Rate)
-                   Globals.UserFile = user
+                   Assert.Equal(user, Globals.UserFile)
                End Sub)
     End Sub
 
