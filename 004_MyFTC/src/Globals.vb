@@ -111,7 +111,9 @@ Public Class Globals
         Abbr.SetAbbr(userIni.GetCustomSection("Abbreviations"))
 
         Dim aryWords As String(,) = userIni.GetCustomSection("Word Prediction List")
-        ' Words are added to whatever the list already holds.
+        ' A user's words replace the last user's, which would otherwise be offered twice and saved
+        ' into this user's file.
+        Abbr.Words.Clear()
         For i As Integer = 0 To aryWords.GetUpperBound(0)
             Abbr.Words.AddInOrder(New Word(aryWords(i, 0), aryWords(i, 1)))
         Next

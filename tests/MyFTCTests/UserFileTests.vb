@@ -24,6 +24,8 @@ Public Class UserFileTests
                    Ui.Answer(FileName(user))
                    App.Window.mnuOpen.PerformClick()
                    Assert.Equal(4, Globals.Voice.Rate)
+                   ' The words replace the last user's: each is offered once.
+                   Assert.Single(Globals.Abbr.Words.FindAll(Function(word) word.Word = "the"))
                    Assert.StartsWith(Path.GetFileNameWithoutExtension(user) & " - MyFTC", App.Window.Text)
                    ' Cancel keeps the user that is open.
                    Ui.Answer(Press("Cancel"))
