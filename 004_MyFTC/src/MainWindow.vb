@@ -284,11 +284,11 @@ Partial Friend Class MainWindow
         AddMdiChild()
     End Sub
     Private Sub mnuOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOpen.Click
-        Dim FileName As String = GetFileName()
-        ' Cancel keeps the user that is open.
-        If FileName = "CANCEL" Then Exit Sub
-        UserFile = FileName
+        Dim LastUser As String = UserFile
+        UserFile = GetFileName()
         OpenUser()
+        ' Cancel loads nothing and leaves no user file: the user that was open stays.
+        If IsNothing(UserFile) Then UserFile = LastUser : Exit Sub
         MainWindow_Load(Nothing, Nothing)
 
     End Sub
