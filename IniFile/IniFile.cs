@@ -49,7 +49,7 @@ namespace IniFile
 	                    }
 	                    // Empty lines are dropped here, so every index in Lines refers to a
 	                    // non-empty line. A line of only spaces is kept.
-	                    if (Operators.CompareString(strLine, "", false) != 0)
+	                    if (strLine != "")
 	                    {
 	                        lstLines.Add(strLine);
 	                    }
@@ -85,9 +85,9 @@ namespace IniFile
 	                        // Custom section: the header line itself is skipped. For a header at
 	                        // index 3 and a last line at index 6, this holds 6 - 3 = 3 lines,
 	                        // indices 4 to 6.
-	                        string[] SectionContents = new string[SectionIndices[1, i] - SectionIndices[0, i] - 1 + 1];
+	                        string[] SectionContents = new string[SectionIndices[1, i] - SectionIndices[0, i]];
 	                        Array.Copy(Lines, SectionIndices[0, i] + 1, SectionContents, 0, SectionIndices[1, i] - SectionIndices[0, i]);
-	                        string[,] SectionContents2 = new string[SectionIndices[1, i] - SectionIndices[0, i] - 1 + 1, 2];
+	                        string[,] SectionContents2 = new string[SectionIndices[1, i] - SectionIndices[0, i], 2];
 	                        for (int j = 0; j <= SectionContents.GetUpperBound(0); j++)
 	                        {
 	                            string[] CurrentLine = Quotes.Split(SectionContents[j], this.chrSeperator);
@@ -129,11 +129,9 @@ namespace IniFile
 	        /// <returns>the value of the key if found, else a NULL (Nothing) value</returns>
 	        public string GetKey(string Section, string Key)
 	        {
-	            object sectionKey = this.hshFile[Section];
-	            object[] args = new object[] { Key };
 	            // The section's indexer is called through late binding. A missing section gives
 	            // null here, and the lookup on it fails.
-	            return Conversions.ToString(NewLateBinding.LateIndexGet(sectionKey, args, null));
+	            return Conversions.ToString(NewLateBinding.LateIndexGet(this.hshFile[Section], new object[] { Key }, null));
 	        }
 	        /// <summary>
 	        /// Retreieves all the keys in a section specified
@@ -144,8 +142,7 @@ namespace IniFile
 	        {
 	            // This reads the Keys property through late binding, so it only works for standard
 	            // (Hashtable) sections.
-	            object sectionKeys = NewLateBinding.LateGet(this.hshFile[Section], null, "Keys", new object[0], null, null, null);
-	            return (ICollection)sectionKeys;
+	            return (ICollection)NewLateBinding.LateGet(this.hshFile[Section], null, "Keys", new object[0], null, null, null);
 	        }
 	        /// <summary>
 	        /// Retrieves the Sections in the INI FILE
@@ -190,7 +187,7 @@ namespace IniFile
 	            // There is one column per line starting with "[". Row 0 holds the header index and
 	            // row 1 holds the section's last line index. With no headers the array has zero
 	            // columns and the constructor's loop does nothing.
-	            retVal = new int[2, TotalSections - 1 + 1];
+	            retVal = new int[2, TotalSections];
 	            //Dimension the index array to the total number of Sections
 	            int Position = 0;
 	            for (int j = 0; j <= Lines.GetUpperBound(0); j++)
@@ -219,7 +216,7 @@ namespace IniFile
 	        }
 	        private Hashtable SplitLines(string[] Lines, int StartPos, int EndPos)
 	        {
-	            string[] TempArr = new string[2];
+	            string[] TempArr;
 	            Hashtable TempHashTable = new Hashtable();
 	            for (int i = StartPos; i <= EndPos; i++)
 	            {
@@ -285,10 +282,9 @@ namespace IniFile
 	                this.hshFile[Section] = Added;
 	                return;
 	            }
-	            object[] args = new object[] { key, value };
 	            // This sets the value through the section's indexer, so an existing key is
 	            // overwritten rather than duplicated.
-	            NewLateBinding.LateIndexSetComplex(section, args, null, false, true);
+	            NewLateBinding.LateIndexSetComplex(section, new object[] { key, value }, null, false, true);
 	        }
 	        /// <summary>
 	        /// Deletes the specified key from the specified section in an INI file
@@ -298,14 +294,11 @@ namespace IniFile
 	        /// <remarks>Raises an exception (ApplicationException) if the specified key doesn't exist</remarks>
 	        public void RemoveKey(string Section, string Key)
 	        {
-	            object sectionHashtable = this.hshFile[Section];
 	            // The key test is late-bound. It fails if the section is missing or is a custom
 	            // array.
-	            object containsKey = NewLateBinding.LateGet(sectionHashtable, null, "ContainsKey", new object[] { Key }, null, null, null);
-	            if (Conversions.ToBoolean(containsKey))
+	            if (Conversions.ToBoolean(NewLateBinding.LateGet(this.hshFile[Section], null, "ContainsKey", new object[] { Key }, null, null, null)))
 	            {
-	                object sectionItem = this.hshFile[Section];
-	                NewLateBinding.LateCall(sectionItem, null, "Remove", new object[] { Key }, null, null, null, true);
+	                NewLateBinding.LateCall(this.hshFile[Section], null, "Remove", new object[] { Key }, null, null, null, true);
 	            }
 	            else
 	            {
@@ -352,15 +345,14 @@ namespace IniFile
 	                {
 	                    DictionaryEntry Entry;
 	                    // Enumerator the Hashtable Items
-	                    object current = MasterEnum.Current;
-	                    Entry = (current == null ? default(DictionaryEntry) : (DictionaryEntry)current);
+	                    Entry = (DictionaryEntry)MasterEnum.Current;
 
 	                    // Only an exact Hashtable is written as key=value lines. Any other value type
 	                    // is written as a custom section.
 	                    if (Entry.Value.GetType() == typeof(Hashtable))
 	                    {
 	                        //handle section type section
-	                        this.sw.WriteLine(Operators.ConcatenateObject(Operators.ConcatenateObject("[", Entry.Key), "]"));
+	                        this.sw.WriteLine("[" + Entry.Key + "]");
 	                        //Write the section header
 	                        IEnumerator CE = null;
 	                        //SE: SubEntry CE:ContentsEnumerator
@@ -371,12 +363,11 @@ namespace IniFile
 	                            while (CE.MoveNext())
 	                            {
 	                                DictionaryEntry SE;
-	                                current = CE.Current;
-	                                SE = (current == null ? default(DictionaryEntry) : (DictionaryEntry)current);
+	                                SE = (DictionaryEntry)CE.Current;
 	                                // Values are always written wrapped in double quotes. A null value
 	                                // in the table would fail at Entry.Value.GetType() on the outer
 	                                // level only.
-	                                this.sw.WriteLine(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(Operators.ConcatenateObject(SE.Key, "="), '"'), SE.Value), '"'));
+	                                this.sw.WriteLine(SE.Key + "=\"" + SE.Value + "\"");
 	                            }
 	                        }
 	                        finally
@@ -390,19 +381,10 @@ namespace IniFile
 	                    else
 	                    {
 	                        //handle custom sections in Array form
-	                        this.sw.WriteLine(Operators.ConcatenateObject(Operators.ConcatenateObject("[", Entry.Key), "] (Custom Section)"));
-	                        object[] quoteArgs = new object[] { Entry.Value, this.chrSeperator };
-	                        bool[] copyBack = new bool[] { true, true };
-	                        // GetQuoteString is called by late binding with copy-back enabled, so it
-	                        // may change the separator argument.
-	                        object quoteString = NewLateBinding.LateGet(null, typeof(Quotes), "GetQuoteString", quoteArgs, null, null, copyBack);
-	                        if (copyBack[1])
-	                        {
-	                            // A separator changed by GetQuoteString is copied back into
-	                            // chrSeperator and used for the sections that follow.
-	                            this.chrSeperator = (char)Conversions.ChangeType(quoteArgs[1], typeof(char));
-	                        }
-	                        this.sw.WriteLine(quoteString);
+	                        this.sw.WriteLine("[" + Entry.Key + "] (Custom Section)");
+	                        // GetQuoteString is called by late binding, which picks the overload that
+	                        // fits the section's array.
+	                        this.sw.WriteLine(NewLateBinding.LateGet(null, typeof(Quotes), "GetQuoteString", new object[] { Entry.Value, this.chrSeperator }, null, null, null));
 	                    }
 	                    //Add a blank line to separate the sections
 	                    this.sw.WriteLine();
