@@ -46,13 +46,13 @@ Public Class Abbreviations
 	Public Function CheckAbbr() As String
 		' The result is one "{BS}" per buffered character, which erases the typed text, then the
 		' replacement. Nothing means there is nothing to send.
-		Dim BkspCount As String = "", Buf As String = Buffer, N As Integer
+		Dim Backspaces As String = "", Buf As String = Buffer, N As Integer
 		For N = 1 To Buf.Length
-			BkspCount &= "{BS}"
+			Backspaces &= "{BS}"
 		Next
 		If Abbr.ContainsKey(Buf) Then
 			ClearBuffer(False)
-			CheckAbbr = BkspCount & Abbr(Buf)
+			CheckAbbr = Backspaces & Abbr(Buf)
 		ElseIf WordPredEnabled AndAlso IsNumeric(Buf.Chars(Buf.Length - 1)) AndAlso Val(Buf.Chars(Buf.Length - 1)) <= WordList.Count AndAlso Val(Buf.Chars(Buf.Length - 1)) <> 0 Then
 			Dim Word As String = CType(WordList.Item(Val(Buf.Chars(Buf.Length - 1)) - 1), String)
 
@@ -63,7 +63,7 @@ Public Class Abbreviations
 
 			' The word is replaced, so its letters and digit leave the buffer, as an abbreviation's do.
 			ClearBuffer(False)
-			CheckAbbr = BkspCount & Word & " "
+			CheckAbbr = Backspaces & Word & " "
 		Else
 			CheckAbbr = Nothing
 		End If

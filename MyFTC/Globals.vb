@@ -17,7 +17,7 @@ Public Class Globals
     Public Shared ReadMode As Byte
     Public Shared StartMinimized As Boolean
     Public Shared MdiMaximized As Boolean
-    Public Shared SpeakOmReturn As Boolean
+    Public Shared SpeakOnReturn As Boolean
     Public Shared AlwaysSave As Boolean
 
     Public Shared UserFile As String = ""
@@ -103,7 +103,7 @@ Public Class Globals
         ' SAPI volume runs 0 to 100 and rate -10 to 10.
         Voice.Volume = userIni.GetKey("Voice", "Volume")
         Voice.Rate = userIni.GetKey("Voice", "Rate")
-        SpeakOmReturn = userIni.GetKey("Voice", "SpeakOnReturn")
+        SpeakOnReturn = userIni.GetKey("Voice", "SpeakOnReturn")
         StartMinimized = userIni.GetKey("Options", "StartMinimized")
         MdiMaximized = userIni.GetKey("Options", "MdiMaximized")
         AlwaysSave = userIni.GetKey("Options", "AlwaysSave")

@@ -89,7 +89,7 @@ Class HotkeysSettings
     ''' </summary>
     Private Sub SetLine(ByVal Row As Byte, ByVal Shift As Byte)
         'c`touwk uh`j`wujh j.
-        Dim DoOperations() As Char = {"□"c, "■"c}
+        Dim Boxes() As Char = {"□"c, "■"c}
 
         'bohjwh w"`ok w"obmun -h H.
         'Khwnh vus`zwk ukm phhjh: JJHy Hotkey dh"c"u uponzw ayw-"`khwnw.
@@ -114,7 +114,7 @@ Class HotkeysSettings
         'uponzw ayw-"`khwnh.
         For num As Byte = 0 To 3
             ' Modes(0, num) is 0 or 1, which picks the empty box or the filled box.
-            lsvHotkeys.Items(Row).SubItems.Add(DoOperations(Modes(0, num)))
+            lsvHotkeys.Items(Row).SubItems.Add(Boxes(Modes(0, num)))
         Next
     End Sub
 

@@ -58,31 +58,31 @@ Public Class Import
 
         'n`zh upwnl.
         Dim sChar As Char
-        Dim Temp As Integer = 0
+        Dim Depth As Integer = 0
         Dim curLine As String = Lines(LineNum)
         ' GetFile drops blank lines, so every line has a first character.
-        sChar = curLine.Substring(Temp, 1)
+        sChar = curLine.Substring(Depth, 1)
 
         ' Leading dots give the depth: "..Apples" has depth 2 and the name "Apples".
         While sChar = "."
-            Temp += 1
-            sChar = curLine.Substring(Temp, 1)
+            Depth += 1
+            sChar = curLine.Substring(Depth, 1)
         End While
 
         'Get the name.
-        Dim NewTree As New TreeNode(curLine.Substring(Temp, curLine.Length - Temp))
+        Dim NewTree As New TreeNode(curLine.Substring(Depth, curLine.Length - Depth))
 
-        Select Case Temp
+        Select Case Depth
             ' A shallower line walks up one parent for each level it rises.
             Case Is < Level
                 'n`zh YjYh w`j`uw oayltv dh tmojhk.
                 Dim MyParent As TreeNode = MyTreeNode
                 'n`zh "`cwjhk WhyJ yp oayltvo.
-                For i As Integer = 1 To Level - Temp
+                For i As Integer = 1 To Level - Depth
                     MyParent = MyParent.Parent
                 Next
                 MyParent.Nodes.Add(NewTree)
-                MakeTree(MyParent, Lines, LineNum + 1, Temp)
+                MakeTree(MyParent, Lines, LineNum + 1, Depth)
             Case Is = Level
                 'h"f j.
                 MyTreeNode.Nodes.Add(NewTree)

@@ -18,12 +18,12 @@ Module Keyboard
                 Case Keys.D4
                     Globals.Abbr.WordPredPosition = WordsWindow.Position.BottomRight
                 Case Else
-                    GoTo case1
+                    GoTo MousekeysKeys
             End Select
             e.hooked = True
             Exit Sub
         End If
-case1:
+MousekeysKeys:
         If e.KeyCode = Globals.MK.aryHotkeys(15, 4) And Globals.MK.Enabled = True And e.Alt = Globals.MK.aryHotkeys(15, 0) And e.Ctrl = Globals.MK.aryHotkeys(15, 1) And e.Shift = Globals.MK.aryHotkeys(15, 2) Then
             ' Toggle hotkeys.
             If Globals.MK.aryHotkeys(15, 4) <> Keys.NumLock Then
@@ -151,12 +151,12 @@ case1:
                         MouseApi.MiddleButtonUp()
                     End If
                 Case Else
-                    GoTo case2
+                    GoTo TypedKeys
             End Select
             e.hooked = True
             Exit Sub
         End If
-case2:
+TypedKeys:
         If KBH.IsChar(e) Then
             c = KBH.GetChar(e)
             Globals.Abbr.AddChar(c)

@@ -25,7 +25,7 @@ Partial Class MainWindow
         Me.mnuHotkeyEditor = New System.Windows.Forms.MenuItem
         Me.mnuVoiceSettings = New System.Windows.Forms.MenuItem
         Me.mnuAbbrEditor = New System.Windows.Forms.MenuItem
-        Me.mnuMosekeys = New System.Windows.Forms.MenuItem
+        Me.mnuMousekeys = New System.Windows.Forms.MenuItem
         Me.mnuPronunEditor = New System.Windows.Forms.MenuItem
         Me.mnuWPSettings = New System.Windows.Forms.MenuItem
         Me.MenuItem3 = New System.Windows.Forms.MenuItem
@@ -54,7 +54,7 @@ Partial Class MainWindow
         Me.TrayIcon = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.mnuTrayIcon = New System.Windows.Forms.ContextMenu
         Me.mnuTrayIconExit = New System.Windows.Forms.MenuItem
-        Me.HotkeyCOM = New MCLHotkey.SystemWideHotkeyComponent(Me.components)
+        Me.HotkeyMW = New MCLHotkey.SystemWideHotkeyComponent(Me.components)
         Me.dlgNewUser = New System.Windows.Forms.OpenFileDialog
         Me.pnlMain = New System.Windows.Forms.Panel
         Me.chkReadMode = New System.Windows.Forms.CheckBox
@@ -182,7 +182,7 @@ Partial Class MainWindow
         'mnuUser
         '
         Me.mnuUser.Index = 1
-        Me.mnuUser.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuPhrasesEditor, Me.mnuHotkeyEditor, Me.mnuVoiceSettings, Me.mnuAbbrEditor, Me.mnuMosekeys, Me.mnuPronunEditor, Me.mnuWPSettings, Me.MenuItem3, Me.mnuStartupLoad, Me.mnuStartMinimized, Me.mnuAlwaysSave})
+        Me.mnuUser.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuPhrasesEditor, Me.mnuHotkeyEditor, Me.mnuVoiceSettings, Me.mnuAbbrEditor, Me.mnuMousekeys, Me.mnuPronunEditor, Me.mnuWPSettings, Me.MenuItem3, Me.mnuStartupLoad, Me.mnuStartMinimized, Me.mnuAlwaysSave})
         Me.mnuUser.Text = "&User Settings"
         '
         'mnuPhrasesEditor
@@ -205,10 +205,10 @@ Partial Class MainWindow
         Me.mnuAbbrEditor.Index = 3
         Me.mnuAbbrEditor.Text = "&Abbreviation Editor"
         '
-        'mnuMosekeys
+        'mnuMousekeys
         '
-        Me.mnuMosekeys.Index = 4
-        Me.mnuMosekeys.Text = "&Mousekeys Settings"
+        Me.mnuMousekeys.Index = 4
+        Me.mnuMousekeys.Text = "&Mousekeys Settings"
         '
         'mnuPronunEditor
         '
@@ -416,13 +416,13 @@ Partial Class MainWindow
         Me.mnuTrayIconExit.Index = 0
         Me.mnuTrayIconExit.Text = "E&xit"
         '
-        'HotkeyCOM
+        'HotkeyMW
         '
-        Me.HotkeyCOM.Altkey = False
-        Me.HotkeyCOM.ControlKey = False
-        Me.HotkeyCOM.HotKey = System.Windows.Forms.Keys.None
-        Me.HotkeyCOM.ShiftKey = False
-        Me.HotkeyCOM.WinKey = False
+        Me.HotkeyMW.Altkey = False
+        Me.HotkeyMW.ControlKey = False
+        Me.HotkeyMW.HotKey = System.Windows.Forms.Keys.None
+        Me.HotkeyMW.ShiftKey = False
+        Me.HotkeyMW.WinKey = False
         '
         'dlgNewUser
         '
@@ -568,7 +568,7 @@ Partial Class MainWindow
     Friend WithEvents btnFirst As System.Windows.Forms.Button
     Friend WithEvents btnPrev As System.Windows.Forms.Button
     Friend WithEvents TrayIcon As System.Windows.Forms.NotifyIcon
-    Friend WithEvents HotkeyCOM As MCLHotkey.SystemWideHotkeyComponent
+    Friend WithEvents HotkeyMW As MCLHotkey.SystemWideHotkeyComponent
     Friend WithEvents dlgNewUser As System.Windows.Forms.OpenFileDialog
     Friend WithEvents mnuTrayIcon As System.Windows.Forms.ContextMenu
     Friend WithEvents mnuTrayIconExit As System.Windows.Forms.MenuItem
@@ -587,7 +587,7 @@ Partial Class MainWindow
     Friend WithEvents mnuHelpContents As System.Windows.Forms.MenuItem
     Friend WithEvents mnuAbout As System.Windows.Forms.MenuItem
     Friend WithEvents mnuAbbrEditor As System.Windows.Forms.MenuItem
-    Friend WithEvents mnuMosekeys As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuMousekeys As System.Windows.Forms.MenuItem
     Friend WithEvents mnuAlwaysSave As System.Windows.Forms.MenuItem
     Friend WithEvents mnuWPSettings As System.Windows.Forms.MenuItem
     Friend WithEvents HotkeyWP As MCLHotkey.SystemWideHotkeyComponent

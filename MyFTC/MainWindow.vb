@@ -105,7 +105,7 @@ Partial Friend Class MainWindow
                     MainText.Clear()
                 ElseIf (KeyCode = aryHotkeys(2, 0)) And (Shift = aryHotkeys(2, 1)) Then
                     chkReadMode.Checked = Not chkReadMode.Checked
-                ElseIf ((KeyCode = 13) AndAlso SpeakOmReturn) And (MainText.Text.Length > 0) Then
+                ElseIf ((KeyCode = 13) AndAlso SpeakOnReturn) And (MainText.Text.Length > 0) Then
                     ' Enter speaks from the last line feed before the caret up to the caret.
                     ' e.Handled stays False so the newline is still typed.
                     Dim intStart As Integer = MainText.Text.Substring(0, MainText.SelectionStart).LastIndexOf(Microsoft.VisualBasic.vbLf)
@@ -239,7 +239,7 @@ Partial Friend Class MainWindow
         If Not IsNothing(Listener) Then Listener.Dispose()
         Listener = New MCLHotkey.GlobalHotkeyListener(CType(CInt(aryHotkeys(Row, 0)), Keys), CInt(aryHotkeys(Row, 1)), Pressed)
     End Sub
-    Private Sub HotkeyCOM_HotkeyPressed(ByVal sender As Object, ByVal e As System.EventArgs) Handles HotkeyCOM.HotkeyPressed
+    Private Sub HotkeyMW_HotkeyPressed(ByVal sender As Object, ByVal e As System.EventArgs) Handles HotkeyMW.HotkeyPressed
         Me.ToggleVisibility()
     End Sub
     Private Sub lstPhrases_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstPhrases.SelectedIndexChanged
@@ -320,7 +320,7 @@ Partial Friend Class MainWindow
         UserIni.SetKey("Voice", "Output", VoiceOutputIndex)
         UserIni.SetKey("Voice", "Volume", Voice.Volume())
         UserIni.SetKey("Voice", "Rate", Voice.Rate())
-        UserIni.SetKey("Voice", "SpeakOnReturn", SpeakOmReturn)
+        UserIni.SetKey("Voice", "SpeakOnReturn", SpeakOnReturn)
         UserIni.SetKey("Options", "StartMinimized", StartMinimized)
         UserIni.SetKey("Options", "AlwaysSave", AlwaysSave)
         UserIni.SetCustomSection("Abbreviations", Abbr.GetAbbrArray())
@@ -400,7 +400,7 @@ Partial Friend Class MainWindow
         StartMinimized = mnuStartMinimized.Checked
     End Sub
     Private Sub mnuVoiceSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVoiceSettings.Click
-        Dim VoiceSetDlg As New VoiceSettings(VoiceIndex, CByte(Voice.Volume()), Voice.Rate(), VoiceOutputIndex, SpeakOmReturn)
+        Dim VoiceSetDlg As New VoiceSettings(VoiceIndex, CByte(Voice.Volume()), Voice.Rate(), VoiceOutputIndex, SpeakOnReturn)
         If VoiceSetDlg.ShowDialog() = DialogResult.OK Then
             VoiceIndex = VoiceSetDlg.VoiceIndex
             ' VoiceIndex and VoiceOutputIndex are positions in the installed voice and output
@@ -410,7 +410,7 @@ Partial Friend Class MainWindow
             Voice.AudioOutput = Voice.GetAudioOutputs("", "").Item(VoiceOutputIndex)
             Voice.Rate = CInt(VoiceSetDlg.VoiceRate)
             Voice.Volume = CInt(VoiceSetDlg.VoiceVolume)
-            SpeakOmReturn = VoiceSetDlg.SpeakOnReturn
+            SpeakOnReturn = VoiceSetDlg.SpeakOnReturn
         End If
         VoiceSetDlg.Dispose()
     End Sub
@@ -622,7 +622,7 @@ NextJ2:
             ' SVSFIsXML makes SAPI markup in the text take effect. An ArgumentException from Speak
             ' is reported as invalid XML.
             Voice.Speak(strText, SpeechVoiceSpeakFlags.SVSFlagsAsync Or SpeechVoiceSpeakFlags.SVSFIsXML)
-        Catch dlgExeption As ArgumentException
+        Catch ex As ArgumentException
             MessageBox.Show("Invalid XML.", "Speak Error")
         End Try
 
@@ -645,11 +645,11 @@ NextJ2:
 
 
     Private Sub mnuPronunEditor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPronunEditor.Click
-        Dim ProunDlg As New PronunciationsEditor(aryPronun)
-        If ProunDlg.ShowDialog = DialogResult.OK Then
-            aryPronun = ProunDlg.Pronunciations
+        Dim PronunDlg As New PronunciationsEditor(aryPronun)
+        If PronunDlg.ShowDialog = DialogResult.OK Then
+            aryPronun = PronunDlg.Pronunciations
         End If
-        ProunDlg.Dispose()
+        PronunDlg.Dispose()
     End Sub
 
     Private Sub mnuHelpContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpContents.Click
@@ -667,7 +667,7 @@ NextJ2:
         AbbrEdit.Dispose()
     End Sub
 
-    Private Sub mnuMosekeys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMosekeys.Click
+    Private Sub mnuMousekeys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMousekeys.Click
         MK.mnuConfigure.PerformClick()
     End Sub
 

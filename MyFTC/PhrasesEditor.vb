@@ -118,14 +118,14 @@ AddAgain:
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim struponthefloor As String = ""
+        Dim strDeleteWhat As String = ""
         If IsNothing(trvPhrases.SelectedNode) Then Exit Sub
         If trvPhrases.SelectedNode.Nodes.Count = 0 Then
-            struponthefloor = "folder or phrase?"
+            strDeleteWhat = "folder or phrase?"
         Else
-            struponthefloor = "folder?  All folders and phrases will also be deleted."
+            strDeleteWhat = "folder?  All folders and phrases will also be deleted."
         End If
-        If MsgBox("Are you sure you want to delete this " & struponthefloor, MsgBoxStyle.YesNo, "Delete Folder/Phrases") = MsgBoxResult.Yes Then
+        If MsgBox("Are you sure you want to delete this " & strDeleteWhat, MsgBoxStyle.YesNo, "Delete Folder/Phrases") = MsgBoxResult.Yes Then
             trvPhrases.SelectedNode.Remove()
         End If
     End Sub

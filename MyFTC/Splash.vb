@@ -6,7 +6,7 @@ Public Class Splash
     Sub New(ByVal About As Boolean)
         InitializeComponent()
         If About Then
-            AddHandler KeyDown, AddressOf Splash_KeyPress
+            AddHandler KeyDown, AddressOf Splash_KeyDown
             AddHandler Click, AddressOf Splash_Click
             ' Lets Escape reach the form even while the link label has focus.
             Me.KeyPreview = True
@@ -15,7 +15,7 @@ Public Class Splash
         End If
     End Sub
 
-    Private Sub Splash_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Splash_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If

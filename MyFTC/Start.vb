@@ -33,7 +33,7 @@ Partial Public Class Start : Inherits System.Windows.Forms.Form
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
 
         'Starts the hotkey waiting callback
-        MainForm.HotkeyCOM.HotkeyWaitCallback(HotkeyPressedMW, False) 'Starts waiting on the hotkey and calls HotkeyPressed when one is pressed
+        MainForm.HotkeyMW.HotkeyWaitCallback(HotkeyPressedMW, False) 'Starts waiting on the hotkey and calls HotkeyPressed when one is pressed
         MainForm.HotkeyWP.HotkeyWaitCallback(HotkeyPressedWP, False)
         MainForm.HotKeyWPPos.HotkeyWaitCallback(HotkeyPressedWPPos, False)
         If Not IsNothing(Abbr.WPWin) Then Abbr.WordPredEnabled = False

@@ -66,7 +66,7 @@ Public Class VoiceSettings : Inherits System.Windows.Forms.Form
     ''' Hiding keeps the controls readable through the properties; each button's DialogResult tells
     ''' OK from Cancel.
     ''' </summary>
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click, btnCancel.Click
+    Private Sub Buttons_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click, btnCancel.Click
         Me.Hide()
     End Sub
 

@@ -194,7 +194,7 @@ Public Class EditorTests
                    Assert.Equal(1, Globals.VoiceIndex)
                    Assert.Equal(40, Globals.Voice.Volume)
                    Assert.Equal(3, Globals.Voice.Rate)
-                   Assert.True(Globals.SpeakOmReturn)
+                   Assert.True(Globals.SpeakOnReturn)
                    Ui.Answer(Sub(f)
                                  Named(Of TrackBar)(f, "tkbRate").Value = -5
                                  Press("Cancel")(f)

@@ -54,7 +54,7 @@ Public Class MousekeysTests
                                  All(Of NumericUpDown)(f)(1).Value = 3
                                  Press("OK")(f)
                              End Sub)
-                   w.mnuMosekeys.PerformClick()
+                   w.mnuMousekeys.PerformClick()
                    Assert.Equal({12, 3}, {mk.intMaxSpeed, mk.intAcceleration})
                    Assert.True(mk.Enabled And mk.TrayIcon.Visible)
                    Ui.Answer(Sub(f)
@@ -62,7 +62,7 @@ Public Class MousekeysTests
                                  All(Of NumericUpDown)(f)(0).Value = 40
                                  Press("Cancel")(f)
                              End Sub)
-                   w.mnuMosekeys.PerformClick()
+                   w.mnuMousekeys.PerformClick()
                    Assert.Equal(12, mk.intMaxSpeed)
                    Assert.True(mk.Enabled)
                End Sub)
