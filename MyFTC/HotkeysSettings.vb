@@ -56,7 +56,7 @@ Class HotkeysSettings
 
     Private Sub btnChange_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnChange.Click
         If lsvHotkeys.SelectedIndices.Count = 1 Then
-            Dim HK(1) As Byte
+            Dim HK As Byte()
             HK = dlgGetHotkey.GetHotkey(CByte(tmpHotkeys(lsvHotkeys.SelectedIndices(0), 0)), _
                                         CByte(tmpHotkeys(lsvHotkeys.SelectedIndices(0), 1)), _
                                         (lsvHotkeys.SelectedItems(0).Text.IndexOf("(G)") >= 0))

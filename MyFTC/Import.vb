@@ -31,7 +31,6 @@ Public Class Import
         Dim objInput As New StreamReader(FileName)
         Dim MyLines As ArrayList
         Dim tmpline As String
-        Dim temp As Integer = 0
 
         'Read a file, save the non-blank lines to the array
         MyLines = New ArrayList
@@ -42,7 +41,6 @@ Public Class Import
             If tmpline <> "" Then
                 MyLines.Add(tmpline) ' If the line is not empty
             End If
-            temp += 1
         Loop Until tmpline Is Nothing
         objInput.Close()
 

@@ -62,7 +62,7 @@ Partial Friend Class MainWindow
 
     End Sub
     Private Sub MainWindow_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If ((UserFile <> "") Or 0) Then
+        If UserFile <> "" Then
             If AlwaysSave Then
                 mnuSave.PerformClick()
             Else
@@ -105,7 +105,7 @@ Partial Friend Class MainWindow
                     MainText.Clear()
                 ElseIf (KeyCode = aryHotkeys(2, 0)) And (Shift = aryHotkeys(2, 1)) Then
                     chkReadMode.Checked = Not chkReadMode.Checked
-                ElseIf ((KeyCode = 13) AndAlso SpeakOnReturn) And (MainText.Text.Length > 0) Then
+                ElseIf ((KeyCode = Keys.Return) AndAlso SpeakOnReturn) And (MainText.Text.Length > 0) Then
                     ' Enter speaks from the last line feed before the caret up to the caret.
                     ' e.Handled stays False so the newline is still typed.
                     Dim intStart As Integer = MainText.Text.Substring(0, MainText.SelectionStart).LastIndexOf(Microsoft.VisualBasic.vbLf)
@@ -122,27 +122,27 @@ Partial Friend Class MainWindow
                 Select Case KeyCode
                     ' Keys 1 to 4 pick the modes in the same order as the radio button Tags, which
                     ' are the ReadMode numbers 1 to 4.
-                    Case 49 'Radio Buttons
+                    Case Keys.D1 'Radio Buttons
                         rdbParagraph.Checked = True
-                    Case 50
+                    Case Keys.D2
                         rdbWord.Checked = True
-                    Case 51
+                    Case Keys.D3
                         rdbCharacter.Checked = True
-                    Case 52
+                    Case Keys.D4
                         rdbSeperater.Checked = True
-                    Case 13, 32 'read buttons
+                    Case Keys.Return, Keys.Space 'read buttons
                         SpeakText(MainText.SelectedText)
                         Reader.SelectText(MainText, 2, ReadMode)
                     ' Up and Down act like the First and Last buttons; Left and Right act like
                     ' Prev and Next.
-                    Case 38
+                    Case Keys.Up
                         MainText.Select(0, 0)
                         Reader.SelectText(MainText, 0, ReadMode)
-                    Case 37
+                    Case Keys.Left
                         Reader.SelectText(MainText, 0, ReadMode)
-                    Case 39
+                    Case Keys.Right
                         Reader.SelectText(MainText, 2, ReadMode)
-                    Case 40
+                    Case Keys.Down
                         MainText.Select(MainText.TextLength, 0)
                         Reader.SelectText(MainText, 0, ReadMode)
                     ' Select Case takes the first match, so a read mode hotkey on 1-4, Enter,
@@ -154,10 +154,10 @@ Partial Friend Class MainWindow
                 End Select
             End If
             ' Esc and the function keys are handled in both normal and read mode.
-            If KeyCode = 27 Then 'esc
-                Call GetPhrases(CByte(0))
+            If KeyCode = Keys.Escape Then 'esc
+                Call GetPhrases(0)
                 e.Handled = True
-            ElseIf ((KeyCode >= 112) And (KeyCode <= 119) And (lstPhrases.Items.Count >= (KeyCode - 111))) Then
+            ElseIf ((KeyCode >= Keys.F1) And (KeyCode <= Keys.F8) And (lstPhrases.Items.Count >= (KeyCode - 111))) Then
                 Call GetPhrases(CByte(KeyCode - 111), CByte(Shift))
                 e.Handled = True
             ElseIf ((KeyCode = aryHotkeys(0, 0)) AndAlso (Shift = aryHotkeys(0, 1))) = True And (MainText.Text <> "") Then
@@ -198,7 +198,7 @@ Partial Friend Class MainWindow
                     .mnuStartupLoad.Checked = True
                 End If
 
-                .GetPhrases(CByte(0))
+                .GetPhrases(0)
 
                 .SetHotkey(HotkeyListenerMW, HotkeyPressedMW, 3)
                 .SetHotkey(HotkeyListenerWP, HotkeyPressedWP, 4)
@@ -309,7 +309,7 @@ Partial Friend Class MainWindow
     Private Sub mnuPhrasesEditor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPhrasesEditor.Click
         Dim PhrasesEdit As New PhrasesEditor
         PhrasesEdit.ShowDialog()
-        GetPhrases(CByte(0))
+        GetPhrases(0)
     End Sub
     Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
         ' User settings use "|" as the separator; MyFTC.ini in SaveSettings uses ",".
@@ -548,7 +548,7 @@ NextJ2:
                 End Select
                 ' After a phrase is used the list returns to the top level. Exit Sub skips
                 ' SetPhrasesLbl because the recursive call has already run it.
-                Call GetPhrases(CByte(0))
+                Call GetPhrases(0)
                 Exit Sub
             End If
         End If
@@ -560,10 +560,10 @@ NextJ2:
     ''' </summary>
     Private Property TextFile() As String
         Get
-            Return CStr(CType(ActiveMdiChild, TextWindow).Tag)
+            Return CStr(ActiveMdiChild.Tag)
         End Get
         Set(ByVal Value As String)
-            CType(ActiveMdiChild, TextWindow).Tag = Value
+            ActiveMdiChild.Tag = Value
         End Set
     End Property
     ''' <summary>

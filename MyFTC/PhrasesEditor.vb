@@ -26,7 +26,7 @@ Public Class PhrasesEditor
         For i = 0 To Globals.aryPhrases.GetUpperBound(0)
             ' Column 0 holds the folder path ending in a backslash, or is empty, so joining the
             ' two columns gives the full path.
-            data(i) = CType(Globals.aryPhrases(i, 0) & Globals.aryPhrases(i, 1), String)
+            data(i) = Globals.aryPhrases(i, 0) & Globals.aryPhrases(i, 1)
         Next
 
         'Add the nodes into the TreeView.
